@@ -9,6 +9,29 @@ Imports System.Drawing.Printing
 Partial Public Class Form1
 	Inherits System.Windows.Forms.Form
 
+	Private xlApp As Excel.Application
+	Private xlBooks As Excel.Workbooks
+	Private xlBook As Excel.Workbook
+	Private xlSheets As Excel.Sheets
+	Private xlSheet As Excel.Worksheet
+	' ExcelClose sets this so that xlApp_WorkbookBeforeClose lets the book close.
+	Private frgClose As Boolean
+
+	''' <summary>
+	''' Starts Excel, opens the book and takes the named sheet. gstrExcelExt gets the book's
+	''' extension, which the exported file name keeps.
+	''' </summary>
+	Private Sub ExcelOpen(ByVal FilePath As String, ByVal SheetName As String)
+		frgClose = False
+		xlApp = CreateObject("Excel.Application")
+		AddHandler xlApp.WorkbookBeforeClose, AddressOf xlApp_WorkbookBeforeClose
+		xlBooks = xlApp.Workbooks
+		xlBook = xlBooks.Open(FilePath)
+		xlSheets = xlBook.Worksheets
+		xlSheet = xlSheets(SheetName)
+		gstrExcelExt = System.IO.Path.GetExtension(FilePath)
+	End Sub
+
 	''' <summary>
 	''' Reads ParamSQLDB.dat from the program folder into the gstrMSKanja globals. Each tagged line
 	''' sets one global to the text after the line's first "]". Reading stops at [END].

@@ -24,7 +24,7 @@ Partial Public Class Form1
     Friend WithEvents PrintDocument2 As System.Drawing.Printing.PrintDocument
     Friend WithEvents lbltmp As System.Windows.Forms.Label
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim strMacAddress As String
         Dim strkey As String
 
