@@ -775,7 +775,7 @@ Partial Public Class Form1
             PictureBox11.Image = CType(iData.GetData(DataFormats.Bitmap), Image)
         End If
 
-        strFilePath = "C:\toa\keyimage\Copy_" & Format(Now, "yyyyMMddhhmmss") & ".jpg"
+        strFilePath = "C:\meldaria\keyimage\Copy_" & Format(Now, "yyyyMMddhhmmss") & ".jpg"
 
 
         With PictureBox11

@@ -166,6 +166,8 @@ Partial Public Class Form1
 			' Only the first 20 lines are kept. The rest are read and dropped.
 			If U <= 20 Then
 				fstr(U) = fs.ReadLine()
+			Else
+				fs.ReadLine()
 			End If
 			U = U + 1
 		End While

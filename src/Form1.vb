@@ -62,11 +62,6 @@ Partial Public Class Form1
         'Set SQL DB
         Call GetSQLDB()
 
-        '################################################
-        '###業者情報 2016/01/14
-        '################################################
-        Call GetOrderInfo()
-
 
         '################################################
         '報告書入力
@@ -115,12 +110,18 @@ Partial Public Class Form1
         CheckBox3.Checked = False
         CheckBox4.Checked = False
 
+        '################################################
+        '###業者情報 2016/01/14
+        ' After the combos are filled, so that their reset does not clear the order's values.
+        '################################################
+        Call GetOrderInfo()
+
 
         '画像フォルダ作成
         '***************************************
 
         'key image
-        strkey = "C:\toa\keyimage"
+        strkey = "C:\meldaria\keyimage"
         ' CreateDirectory does nothing if the folder already exists, so this is safe to run on
         ' every start.
         Directory.CreateDirectory(strkey & "\")
@@ -464,7 +465,7 @@ Partial Public Class Form1
         TextBox16.Text = ""
 
         '削除
-        DeleteFiles("C:\toa\keyimage")
+        DeleteFiles("C:\meldaria\keyimage")
     End Sub
 
 

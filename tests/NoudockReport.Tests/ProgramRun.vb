@@ -1,4 +1,5 @@
 Imports System.Data.Common
+Imports System.Linq
 
 ''' <summary>
 ''' Each test runs the program in a folder of its own: a "C:" folder standing for drive C, with the
@@ -54,19 +55,67 @@ Public MustInherit Class ProgramRun
         Return connection
     End Function
 
-    Protected Sub Execute(ByVal db As String, ByVal sql As String)
-        Using connection As DbConnection = Open(db), command As DbCommand = connection.CreateCommand()
-            command.CommandText = sql
+    ''' <summary>Runs SQL on one of the run's databases; values bind to its "?" markers in order.</summary>
+    Protected Sub Execute(ByVal db As String, ByVal sql As String, ByVal ParamArray values() As Object)
+        Using connection As DbConnection = Open(db), command As DbCommand = Prepare(connection, sql, values)
             command.ExecuteNonQuery()
         End Using
     End Sub
 
-    Protected Function Query(ByVal db As String, ByVal sql As String) As DataTable
-        Using connection As DbConnection = Open(db), command As DbCommand = connection.CreateCommand()
-            command.CommandText = sql
+    Protected Function Query(ByVal db As String, ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
+        Using connection As DbConnection = Open(db), command As DbCommand = Prepare(connection, sql, values)
             Dim table As New DataTable
             table.Load(command.ExecuteReader())
             Return table
         End Using
+    End Function
+
+    Private Function Prepare(ByVal connection As DbConnection, ByVal sql As String, ByVal values() As Object) As DbCommand
+        Dim command As DbCommand = connection.CreateCommand()
+        command.CommandText = sql
+        For Each value As Object In values
+            Dim parameter As DbParameter = command.CreateParameter()
+            parameter.Value = value
+            command.Parameters.Add(parameter)
+        Next
+        Return command
+    End Function
+    ''' <summary>
+    ''' Runs a press that opens a modal dialog and answers it: a message box is closed, an input box
+    ''' gets the answer typed and OK. Returns what the dialog said (a message box's text, or the
+    ''' input box's labels).
+    ''' </summary>
+    Protected Function AnswerDialog(ByVal press As Action, Optional ByVal answer As String = "") As String
+        Dim shown As String = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                Dim text = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                If text IsNot Nothing Then
+                    shown = CStr(text.GetValue(dialog))
+                    dialog.Close()
+                    Return
+                End If
+                Dim controls As List(Of Control) = AllControls(dialog)
+                shown = String.Join(" ", controls.OfType(Of Label)().Select(Function(l) l.Text))
+                controls.OfType(Of TextBox)().First().Text = answer
+                controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+            End Sub
+        timer.Start()
+        press()
+        timer.Dispose()
+        Return shown
+    End Function
+
+    Private Function AllControls(ByVal parent As Control) As List(Of Control)
+        Dim found As New List(Of Control)
+        For Each child As Control In parent.Controls
+            found.Add(child)
+            found.AddRange(AllControls(child))
+        Next
+        Return found
     End Function
 End Class
