@@ -147,7 +147,8 @@ Partial Public Class Form1
                 ' All parts but the last are joined back with a trailing "\". For example,
                 ' "C:\img\a.jpg" gives "C:\img\". A bare file name with no "\" gives an empty
                 ' string.
-                strResult = file.Split("\"c)
+                ' Mono's dialog gives "/" paths, so the system separator splits too.
+                strResult = file.Split("\"c, IO.Path.DirectorySeparatorChar)
 
                 'ディレクトリ名を作成
                 If strResult.GetLowerBound(0) < strResult.GetUpperBound(0) Then
@@ -687,7 +688,7 @@ Partial Public Class Form1
 
         '保存先ディレクトリの作成
         strSaveDase = gstrSaveImagePath & "\DC\DC" & Mid(strSatsueiID, 3, 4) & "\" & GetLeftString(strSatsueiID, 8) & "\" & strPatientID & "\"
-        Call System.IO.Directory.CreateDirectory(strSaveDase)
+        Call System.IO.Directory.CreateDirectory(strSaveDase.Replace("\"c, IO.Path.DirectorySeparatorChar))
         '
         'ファイルをコピー
         Dim strSourceDir As String

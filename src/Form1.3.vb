@@ -781,7 +781,7 @@ Partial Public Class Form1
         With PictureBox11
             If Not (.Image Is Nothing) Then
                 'JPEG形式で保存する
-                .Image.Save(strFilePath, Imaging.ImageFormat.Jpeg)
+                .Image.Save(strFilePath.Replace("\"c, IO.Path.DirectorySeparatorChar), Imaging.ImageFormat.Jpeg)
             End If
         End With
 

@@ -707,43 +707,38 @@ Partial Class Form1
         '
         'PictureBox6
         '
-        Me.PictureBox6.Location = New System.Drawing.Point(1240, 900)
+        Me.PictureBox6.Location = New System.Drawing.Point(1300, 0)
         Me.PictureBox6.Name = "PictureBox6"
         Me.PictureBox6.Size = New System.Drawing.Size(10, 10)
         Me.PictureBox6.TabIndex = 73
-        Me.PictureBox6.Visible = False
         '
         'PictureBox7
         '
-        Me.PictureBox7.Location = New System.Drawing.Point(1240, 900)
+        Me.PictureBox7.Location = New System.Drawing.Point(1300, 0)
         Me.PictureBox7.Name = "PictureBox7"
         Me.PictureBox7.Size = New System.Drawing.Size(10, 10)
         Me.PictureBox7.TabIndex = 74
-        Me.PictureBox7.Visible = False
         '
         'PictureBox8
         '
-        Me.PictureBox8.Location = New System.Drawing.Point(1240, 900)
+        Me.PictureBox8.Location = New System.Drawing.Point(1300, 0)
         Me.PictureBox8.Name = "PictureBox8"
         Me.PictureBox8.Size = New System.Drawing.Size(10, 10)
         Me.PictureBox8.TabIndex = 75
-        Me.PictureBox8.Visible = False
         '
         'PictureBox9
         '
-        Me.PictureBox9.Location = New System.Drawing.Point(1240, 900)
+        Me.PictureBox9.Location = New System.Drawing.Point(1300, 0)
         Me.PictureBox9.Name = "PictureBox9"
         Me.PictureBox9.Size = New System.Drawing.Size(10, 10)
         Me.PictureBox9.TabIndex = 76
-        Me.PictureBox9.Visible = False
         '
         'PictureBox10
         '
-        Me.PictureBox10.Location = New System.Drawing.Point(1240, 900)
+        Me.PictureBox10.Location = New System.Drawing.Point(1300, 0)
         Me.PictureBox10.Name = "PictureBox10"
         Me.PictureBox10.Size = New System.Drawing.Size(10, 10)
         Me.PictureBox10.TabIndex = 77
-        Me.PictureBox10.Visible = False
         '
         'Button8
         '

@@ -612,7 +612,7 @@ Public Class Form3
         With PictureBox19
             ' This saves the last crop built in PictureBox19, not what PictureBox9 shows now.
             If Not .Image Is Nothing Then
-                Call .Image.Save(strCurrentDateImageFile, System.Drawing.Imaging.ImageFormat.Bmp)
+                Call .Image.Save(strCurrentDateImageFile.Replace("\"c, Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Bmp)
             End If
         End With
         MsgBox(strCurrentDateImageFile & " に保存しました。")

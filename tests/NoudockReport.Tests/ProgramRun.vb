@@ -82,7 +82,7 @@ Public MustInherit Class ProgramRun
     End Function
     ''' <summary>
     ''' Runs a press that opens a modal dialog and answers it: a message box is closed, an input box
-    ''' gets the answer typed and OK. Returns what the dialog said (a message box's text, or the
+    ''' or file dialog gets the answer typed and OK. Returns what the dialog said (a message box's text, or the
     ''' input box's labels).
     ''' </summary>
     Protected Function AnswerDialog(ByVal press As Action, Optional ByVal answer As String = "") As String
@@ -101,8 +101,12 @@ Public MustInherit Class ProgramRun
                 End If
                 Dim controls As List(Of Control) = AllControls(dialog)
                 shown = String.Join(" ", controls.OfType(Of Label)().Select(Function(l) l.Text))
-                controls.OfType(Of TextBox)().First().Text = answer
-                controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                controls.First(Function(c) TypeOf c Is TextBox OrElse (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown)).Text = answer
+                If dialog.AcceptButton IsNot Nothing Then
+                    dialog.AcceptButton.PerformClick()
+                Else
+                    controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                End If
             End Sub
         timer.Start()
         press()
