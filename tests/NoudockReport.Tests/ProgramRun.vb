@@ -80,19 +80,29 @@ Public MustInherit Class ProgramRun
         Next
         Return command
     End Function
-    ''' <summary>
-    ''' Runs a press that opens a modal dialog and answers it: a message box is closed, an input box
-    ''' or file dialog gets the answer typed and OK. Returns what the dialog said (a message box's text, or the
-    ''' input box's labels).
-    ''' </summary>
-    Protected Function AnswerDialog(ByVal press As Action, Optional ByVal answer As String = "") As String
-        Dim shown As String = Nothing
+    ''' <summary>Runs a press that opens a modal dialog, and hands the dialog to answer once it shows.</summary>
+    Protected Sub WhileDialogOpens(ByVal press As Action, ByVal answer As Action(Of Form))
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
                 Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)
                 If dialog Is Nothing Then Return
                 timer.Stop()
+                answer(dialog)
+            End Sub
+        timer.Start()
+        press()
+        timer.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the dialog a press opens: a message box is closed; an input box or file dialog gets the
+    ''' answer typed and OK. Returns what it said (a message box's text, or the input box's labels).
+    ''' </summary>
+    Protected Function AnswerDialog(ByVal press As Action, Optional ByVal answer As String = "") As String
+        Dim shown As String = Nothing
+        WhileDialogOpens(press,
+            Sub(dialog)
                 Dim text = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 If text IsNot Nothing Then
                     shown = CStr(text.GetValue(dialog))
@@ -107,10 +117,7 @@ Public MustInherit Class ProgramRun
                 Else
                     controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
                 End If
-            End Sub
-        timer.Start()
-        press()
-        timer.Dispose()
+            End Sub)
         Return shown
     End Function
 
