@@ -93,12 +93,18 @@ Public Class ImageTests
         Return Global.NoudockReport.My.MyProject.Forms.Form3
     End Function
 
-    <Test>
-    Public Sub AThumbnailPressedInTheEditorGoesToTheClickedSlotAndItsButtonEmptiesIt()
-        MakeImage(Local("C:\meldaria\keyimage\a.png"), 40, 30, Color.Red)
+    ''' <summary>Opens the editor on its first page and presses the first thumbnail.</summary>
+    Private Function EditFirstImage() As Form3
         Dim editor As Form3 = OpenEditor()
         editor.Button1.PerformClick()
         Mouse(editor.PictureBox1, "OnMouseDown", 5, 5)
+        Return editor
+    End Function
+
+    <Test>
+    Public Sub AThumbnailPressedInTheEditorGoesToTheClickedSlotAndItsButtonEmptiesIt()
+        MakeImage(Local("C:\meldaria\keyimage\a.png"), 40, 30, Color.Red)
+        Dim editor As Form3 = EditFirstImage()
         Mouse(Main.PictureBox2, "OnClick")
         Assert.AreEqual("a.png", Main.TextBox12.Text)
         Assert.IsNotNull(Main.PictureBox2.Image)
@@ -130,9 +136,7 @@ Public Class ImageTests
     <Test>
     Public Sub FramesResizeByTheirHandlesAndTheCropIsSavedAsBitmap()
         MakeImage(Local("C:\meldaria\keyimage\a.png"), 60, 60, Color.Red)
-        Dim editor As Form3 = OpenEditor()
-        editor.Button1.PerformClick()
-        Mouse(editor.PictureBox1, "OnMouseDown", 5, 5)
+        Dim editor As Form3 = EditFirstImage()
         editor.Button3.PerformClick()
         Assert.AreEqual(New Size(200, 200), editor.PictureBox19.Image.Size, "1:1 frame")
         ' The new frame's bottom-right handle: 100 right of the box's centre, on its middle.
@@ -162,9 +166,7 @@ Public Class ImageTests
     <Test>
     Public Sub ArrowAndCircleMarksAreDrawnOnRelease()
         MakeImage(Local("C:\meldaria\keyimage\a.png"), 60, 60, Color.White)
-        Dim editor As Form3 = OpenEditor()
-        editor.Button1.PerformClick()
-        Mouse(editor.PictureBox1, "OnMouseDown", 5, 5)
+        Dim editor As Form3 = EditFirstImage()
         Dim marked As Func(Of Integer, Integer, Boolean) = Function(x, y) CType(editor.PictureBox20.Image, Bitmap).GetPixel(x, y).ToArgb() = Color.Coral.ToArgb()
 
         editor.RadioButton4.Checked = True
