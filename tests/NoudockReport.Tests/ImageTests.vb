@@ -6,17 +6,6 @@ Imports NoudockReport.Module1
 Public Class ImageTests
     Inherits ProgramRun
 
-    ''' <summary>Writes a small one-colour bitmap in the format its extension names.</summary>
-    Protected Sub MakeImage(ByVal file As String, ByVal width As Integer, ByVal height As Integer, ByVal colour As Color)
-        Using picture As New Bitmap(width, height)
-            Using g As Graphics = Graphics.FromImage(picture)
-                g.Clear(colour)
-            End Using
-            Dim format = If(file.EndsWith(".jpg"), Imaging.ImageFormat.Jpeg, If(file.EndsWith(".bmp"), Imaging.ImageFormat.Bmp, Imaging.ImageFormat.Png))
-            picture.Save(file, format)
-        End Using
-    End Sub
-
     Protected Function WorkingFiles() As String()
         Return Directory.GetFiles(Local("C:\meldaria\keyimage")).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray()
     End Function

@@ -19,6 +19,9 @@ Public Class PrintTests
         Main.TextBox4.Text = "19800316"
         Main.ComboBox1.Text = "F"
         Main.TextBox9.Text = "右前頭葉に小さな陳旧性梗塞を認めます。" & vbCrLf & "経過観察をお勧めします。"
+        MakeImage(Local("C:\meldaria\keyimage\a.png"), 80, 40, Drawing.Color.Blue)
+        Main.TextBox11.Text = "a.png"
+        Main.Button16.PerformClick()
     End Sub
 
     <Test>
@@ -56,16 +59,18 @@ Public Class PrintTests
         Threading.Thread.Sleep(1000)
         ' libgdiplus places printed text in points on the millimetre page, so lines overlap and
         ' pdftotext gives words rather than whole lines for the patient block.
-        Dim text As String = PdfText(printed.Last())
+        Dim text As String = Poppler("pdftotext", printed.Last())
         For Each expected As String In {"1234", "ヤマダ", "花子", "1980/03/16", "昭和", "経過観察をお勧めします。"}
             StringAssert.Contains(expected, text)
         Next
+        StringAssert.IsMatch("image +80 +40 ", Poppler("pdfimages", printed.Last()), "the key image of slot A")
     End Sub
 
-    Private Function PdfText(ByVal pdf As String) As String
-        Using pdftotext As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Dim text As String = pdftotext.StandardOutput.ReadToEnd()
-            pdftotext.WaitForExit()
+    ''' <summary>What a poppler tool prints for the PDF.</summary>
+    Private Function Poppler(ByVal tool As String, ByVal pdf As String) As String
+        Using run As Process = Process.Start(New ProcessStartInfo(tool, """" & pdf & """ " & If(tool = "pdftotext", "-", "-list")) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim text As String = run.StandardOutput.ReadToEnd()
+            run.WaitForExit()
             Return text
         End Using
     End Function

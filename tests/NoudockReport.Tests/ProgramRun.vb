@@ -43,6 +43,17 @@ Public MustInherit Class ProgramRun
         Environment.CurrentDirectory = TestContext.CurrentContext.WorkDirectory
     End Sub
 
+    ''' <summary>Writes a small one-colour bitmap in the format its extension names.</summary>
+    Protected Sub MakeImage(ByVal file As String, ByVal width As Integer, ByVal height As Integer, ByVal colour As Drawing.Color)
+        Using picture As New Drawing.Bitmap(width, height)
+            Using g As Drawing.Graphics = Drawing.Graphics.FromImage(picture)
+                g.Clear(colour)
+            End Using
+            Dim format = If(file.EndsWith(".jpg"), Drawing.Imaging.ImageFormat.Jpeg, If(file.EndsWith(".bmp"), Drawing.Imaging.ImageFormat.Bmp, Drawing.Imaging.ImageFormat.Png))
+            picture.Save(file, format)
+        End Using
+    End Sub
+
     ''' <summary>A path under the run folder, given as the program names it (C:\...).</summary>
     Protected Function Local(ByVal windowsPath As String) As String
         Return Path.Combine(RunFolder, windowsPath.Replace("\"c, "/"c))
