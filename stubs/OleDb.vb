@@ -10,7 +10,9 @@ Namespace Global.System.Data.OleDb
     Public Class OleDbConnection
         Implements IDisposable
 
-        Friend ReadOnly Inner As DbConnection = DbProviderFactories.GetFactory("Mono.Data.Sqlite").CreateConnection()
+        ''' <summary>Mono's SQLite provider, which every class here hands on to.</summary>
+        Friend Shared ReadOnly Sqlite As DbProviderFactory = DbProviderFactories.GetFactory("Mono.Data.Sqlite")
+        Friend ReadOnly Inner As DbConnection = Sqlite.CreateConnection()
 
         ''' <summary>
         ''' Points the SQLite connection at the file named by Data Source. Backslashes become this
@@ -114,7 +116,7 @@ Namespace Global.System.Data.OleDb
 
         ''' <summary>Fills the named table of the data set from SelectCommand; returns the rows added.</summary>
         Public Function Fill(ByVal dataSet As DataSet, ByVal srcTable As String) As Integer
-            Dim adapter As DbDataAdapter = DbProviderFactories.GetFactory("Mono.Data.Sqlite").CreateDataAdapter()
+            Dim adapter As DbDataAdapter = OleDbConnection.Sqlite.CreateDataAdapter()
             adapter.SelectCommand = SelectCommand.CreateInner()
             Return adapter.Fill(dataSet, srcTable)
         End Function
