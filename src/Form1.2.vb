@@ -499,22 +499,21 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Loads one file at its own pixel size. FileMode.Open throws if the file is missing.
+    ''' Loads one file at its own pixel size. ReadAllBytes throws if the file is missing. The image
+    ''' reads from fs while it is shown, so fs stays open.
     ''' </summary>
     Public Sub DispOneImagePic6(ByVal pfileName As String)
         Dim fileName As String = pfileName
         '
         If Len(fileName) = 0 Then Exit Sub
         '
-        Dim fs As New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+        Dim fs As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(fileName))
 
         'あわせて、PictureBoxのSizeModeプロパティをセットする
         PictureBox6.SizeMode = PictureBoxSizeMode.AutoSize
         '指定したファイルをPictureBox6に表示する
         PictureBox6.Image = Image.FromStream(fs)
 
-        '閉じる 
-        fs.Close()
     End Sub
 
     Public Sub DispOneImagePic7(ByVal pfileName As String)
@@ -522,15 +521,13 @@ Partial Public Class Form1
         '
         If Len(fileName) = 0 Then Exit Sub
         '
-        Dim fs As New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+        Dim fs As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(fileName))
 
         'あわせて、PictureBoxのSizeModeプロパティをセットする
         PictureBox7.SizeMode = PictureBoxSizeMode.AutoSize
         '指定したファイルをPictureBox7に表示する
         PictureBox7.Image = Image.FromStream(fs)
 
-        '閉じる 
-        fs.Close()
 
     End Sub
 
@@ -539,15 +536,13 @@ Partial Public Class Form1
         '
         If Len(fileName) = 0 Then Exit Sub
         '
-        Dim fs As New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+        Dim fs As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(fileName))
 
         'あわせて、PictureBoxのSizeModeプロパティをセットする
         PictureBox8.SizeMode = PictureBoxSizeMode.AutoSize
         '指定したファイルをPictureBox8に表示する
         PictureBox8.Image = Image.FromStream(fs)
 
-        '閉じる 
-        fs.Close()
 
     End Sub
 
@@ -556,15 +551,13 @@ Partial Public Class Form1
         '
         If Len(fileName) = 0 Then Exit Sub
         '
-        Dim fs As New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+        Dim fs As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(fileName))
 
         'あわせて、PictureBoxのSizeModeプロパティをセットする
         PictureBox9.SizeMode = PictureBoxSizeMode.AutoSize
         '指定したファイルをPictureBox9に表示する
         PictureBox9.Image = Image.FromStream(fs)
 
-        '閉じる 
-        fs.Close()
 
     End Sub
 
@@ -573,15 +566,13 @@ Partial Public Class Form1
         '
         If Len(fileName) = 0 Then Exit Sub
         '
-        Dim fs As New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+        Dim fs As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(fileName))
 
         'あわせて、PictureBoxのSizeModeプロパティをセットする
         PictureBox10.SizeMode = PictureBoxSizeMode.AutoSize
         '指定したファイルをPictureBox10に表示する
         PictureBox10.Image = Image.FromStream(fs)
 
-        '閉じる 
-        fs.Close()
 
     End Sub
 

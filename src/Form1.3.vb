@@ -477,8 +477,8 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ExcelClose(ByVal FilePath As String, _
-                          Optional ByVal CancelSave As Boolean = True)
+    Private Function ExcelClose(ByVal FilePath As String, _
+                          Optional ByVal CancelSave As Boolean = True) As Boolean
         frgClose = True
         xlApp.DisplayAlerts = False
         If CancelSave = True Then
@@ -500,6 +500,7 @@ Partial Public Class Form1
 
             Try
                 xlBook.SaveAs(FilePath, Format)
+                ExcelClose = True
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
             End Try
@@ -512,7 +513,7 @@ Partial Public Class Form1
         MRComObject(xlBooks)
         xlApp.Quit()
         MRComObject(xlApp)
-    End Sub
+    End Function
     Public Sub OnExport2EXCEL()
 
         Dim StrExlData(30) As String
@@ -574,9 +575,8 @@ Partial Public Class Form1
         xlfile = "C:\NIA2\" & StrExlData(2) & "_" & StrExlData(3) & "_脳ドック報告書_" & _
                  Format(Now(), "yyyyMMddHHmmss") & gstrExcelExt
 
-        ' 開いたブックを保存して閉じる
-        ExcelClose(System.IO.Path.GetFullPath(xlfile))
-        System.Diagnostics.Process.Start(xlfile)
+        ' 開いたブックを保存して閉じる。保存できたときだけ開く
+        If ExcelClose(System.IO.Path.GetFullPath(xlfile)) Then System.Diagnostics.Process.Start(xlfile)
 
     End Sub
 

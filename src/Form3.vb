@@ -344,15 +344,17 @@ Public Class Form3
                 End If
 
                 g = AutoGraphics(PictureBox9)
-                ' The bounding box starts at the press point and takes the absolute drag size, so
-                ' the ellipse always extends right and down from where the press began, whichever
+                ' The bounding box starts at the upper-left of the press and release points and
+                ' takes the absolute drag size, so the ellipse covers the dragged area whichever
                 ' way the mouse moved.
-                g.DrawEllipse(New Pen(Color.Coral, 4), gintsXpos, gintsYpos, tintWidth, tintHeight)     ' ペン=コーラル,太さ=4,楕円の区域
+                objPen = New Pen(Color.Coral, 4)
+                g.DrawEllipse(objPen, Math.Min(gintsXpos, posX), Math.Min(gintsYpos, posY), tintWidth, tintHeight)     ' ペン=コーラル,太さ=4,楕円の区域
                 g.Dispose()
                 PictureBox9.Invalidate()
 
                 gs = AutoGraphics(PictureBox20)
-                gs.DrawEllipse(New Pen(Color.Coral, 4), gintsXpos, gintsYpos, tintWidth, tintHeight)     ' ペン=コーラル,太さ=4,楕円の区域
+                gs.DrawEllipse(objPen, Math.Min(gintsXpos, posX), Math.Min(gintsYpos, posY), tintWidth, tintHeight)     ' ペン=コーラル,太さ=4,楕円の区域
+                objPen.Dispose()
                 gs.Dispose()
                 PictureBox20.Invalidate()
             End If
@@ -613,19 +615,19 @@ Public Class Form3
             ' This saves the last crop built in PictureBox19, not what PictureBox9 shows now.
             If Not .Image Is Nothing Then
                 Call .Image.Save(strCurrentDateImageFile.Replace("\"c, Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Bmp)
+                MsgBox(strCurrentDateImageFile & " に保存しました。")
             End If
         End With
-        MsgBox(strCurrentDateImageFile & " に保存しました。")
 
     End Sub
 
     ''' <summary>
     ''' Loads a file into the hidden holder PictureBox10. An empty path does nothing, and a missing
-    ''' file throws from FileMode.Open.
+    ''' file throws from ReadAllBytes. The image reads from fs while it is shown.
     ''' </summary>
     Public Sub DispOneImagePic10(ByVal pfileName As String)
 
-        Dim fs As FileStream
+        Dim fs As MemoryStream
         Dim sfileName As String
 
         sfileName = pfileName
@@ -633,19 +635,18 @@ Public Class Form3
             Exit Sub
         End If
 
-        fs = New FileStream(sfileName, FileMode.Open)
+        fs = New MemoryStream(File.ReadAllBytes(sfileName))
         ' AutoSize makes this hidden box take the image's own pixel size. DispPic10toPic1 reads
         ' PictureBox10.Width and Height as the source size, so the thumbnail scale depends on this
         ' setting.
         PictureBox10.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox10.Image = Image.FromStream(fs)
-        fs.Close()
 
     End Sub
 
     Public Sub DispOneImagePic11(ByVal pfileName As String)
 
-        Dim fs As FileStream
+        Dim fs As MemoryStream
         Dim sfileName As String
 
         sfileName = pfileName
@@ -653,16 +654,15 @@ Public Class Form3
             Exit Sub
         End If
 
-        fs = New FileStream(sfileName, FileMode.Open)
+        fs = New MemoryStream(File.ReadAllBytes(sfileName))
         PictureBox11.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox11.Image = Image.FromStream(fs)
-        fs.Close()
 
     End Sub
 
     Public Sub DispOneImagePic12(ByVal pfileName As String)
 
-        Dim fs As FileStream
+        Dim fs As MemoryStream
         Dim sfileName As String
 
         sfileName = pfileName
@@ -670,16 +670,15 @@ Public Class Form3
             Exit Sub
         End If
 
-        fs = New FileStream(sfileName, FileMode.Open)
+        fs = New MemoryStream(File.ReadAllBytes(sfileName))
         PictureBox12.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox12.Image = Image.FromStream(fs)
-        fs.Close()
 
     End Sub
 
     Public Sub DispOneImagePic13(ByVal pfileName As String)
 
-        Dim fs As FileStream
+        Dim fs As MemoryStream
         Dim sfileName As String
 
         sfileName = pfileName
@@ -687,16 +686,15 @@ Public Class Form3
             Exit Sub
         End If
 
-        fs = New FileStream(sfileName, FileMode.Open)
+        fs = New MemoryStream(File.ReadAllBytes(sfileName))
         PictureBox13.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox13.Image = Image.FromStream(fs)
-        fs.Close()
 
     End Sub
 
     Public Sub DispOneImagePic14(ByVal pfileName As String)
 
-        Dim fs As FileStream
+        Dim fs As MemoryStream
         Dim sfileName As String
 
         sfileName = pfileName
@@ -704,16 +702,15 @@ Public Class Form3
             Exit Sub
         End If
 
-        fs = New FileStream(sfileName, FileMode.Open)
+        fs = New MemoryStream(File.ReadAllBytes(sfileName))
         PictureBox14.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox14.Image = Image.FromStream(fs)
-        fs.Close()
 
     End Sub
 
     Public Sub DispOneImagePic15(ByVal pfileName As String)
 
-        Dim fs As FileStream
+        Dim fs As MemoryStream
         Dim sfileName As String
 
         sfileName = pfileName
@@ -721,16 +718,15 @@ Public Class Form3
             Exit Sub
         End If
 
-        fs = New FileStream(sfileName, FileMode.Open)
+        fs = New MemoryStream(File.ReadAllBytes(sfileName))
         PictureBox15.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox15.Image = Image.FromStream(fs)
-        fs.Close()
 
     End Sub
 
     Public Sub DispOneImagePic16(ByVal pfileName As String)
 
-        Dim fs As FileStream
+        Dim fs As MemoryStream
         Dim sfileName As String
 
         sfileName = pfileName
@@ -738,16 +734,15 @@ Public Class Form3
             Exit Sub
         End If
 
-        fs = New FileStream(sfileName, FileMode.Open)
+        fs = New MemoryStream(File.ReadAllBytes(sfileName))
         PictureBox16.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox16.Image = Image.FromStream(fs)
-        fs.Close()
 
     End Sub
 
     Public Sub DispOneImagePic17(ByVal pfileName As String)
 
-        Dim fs As FileStream
+        Dim fs As MemoryStream
         Dim sfileName As String
 
         sfileName = pfileName
@@ -755,16 +750,15 @@ Public Class Form3
             Exit Sub
         End If
 
-        fs = New FileStream(sfileName, FileMode.Open)
+        fs = New MemoryStream(File.ReadAllBytes(sfileName))
         PictureBox17.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox17.Image = Image.FromStream(fs)
-        fs.Close()
 
     End Sub
 
     Public Sub DispOneImagePic18(ByVal pfileName As String)
 
-        Dim fs As FileStream
+        Dim fs As MemoryStream
         Dim sfileName As String
 
         sfileName = pfileName
@@ -772,10 +766,9 @@ Public Class Form3
             Exit Sub
         End If
 
-        fs = New FileStream(sfileName, FileMode.Open)
+        fs = New MemoryStream(File.ReadAllBytes(sfileName))
         PictureBox18.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox18.Image = Image.FromStream(fs)
-        fs.Close()
 
     End Sub
 

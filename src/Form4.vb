@@ -175,9 +175,9 @@ Public Class Form4
         Dim LbCnt1 As Integer
         Dim strDat(10) As String
 
-        LbCnt1 = ListView1.Items.Count
+        LbCnt1 = ListView1.SelectedItems.Count
 
-        ' This guard covers only an empty list.
+        ' With no row selected, as in an empty list, the click does nothing.
         If LbCnt1 = 0 Then Exit Sub
 
 
@@ -206,7 +206,7 @@ Public Class Form4
         Dim LbCnt1 As Integer
         Dim strDat(10) As String
 
-        LbCnt1 = ListView2.Items.Count
+        LbCnt1 = ListView2.SelectedItems.Count
 
         If LbCnt1 = 0 Then Exit Sub
 
@@ -229,7 +229,7 @@ Public Class Form4
         Dim LbCnt1 As Integer
         Dim strDat(10) As String
 
-        LbCnt1 = ListView4.Items.Count
+        LbCnt1 = ListView4.SelectedItems.Count
 
         If LbCnt1 = 0 Then Exit Sub
 
@@ -256,7 +256,7 @@ Public Class Form4
         Dim LbCnt1 As Integer
         Dim strDat(10) As String
 
-        LbCnt1 = ListView3.Items.Count
+        LbCnt1 = ListView3.SelectedItems.Count
 
         If LbCnt1 = 0 Then Exit Sub
 

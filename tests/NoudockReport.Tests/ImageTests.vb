@@ -27,7 +27,10 @@ Public Class ImageTests
     Public Sub ShowScalesEachNamedImageToFitItsSlot()
         MakeImage(Local("C:\meldaria\keyimage\wide.png"), 40, 20, Color.Red)
         Main.TextBox13.Text = "wide.png"
-        Main.Button16.PerformClick()
+        ' A viewer holding the file open for reading leaves it readable.
+        Using viewer As New FileStream(Local("C:\meldaria\keyimage\wide.png"), FileMode.Open, FileAccess.Read, FileShare.Read)
+            Main.Button16.PerformClick()
+        End Using
         Assert.IsNull(Main.PictureBox1.Image)
         Assert.AreEqual(New Size(40, 20), Main.PictureBox8.Image.Size)
         Dim slot As Bitmap = CType(Main.PictureBox3.Image, Bitmap)
@@ -85,8 +88,10 @@ Public Class ImageTests
     ''' <summary>Opens the editor on its first page and presses the first thumbnail.</summary>
     Private Function EditFirstImage() As Form3
         Dim editor As Form3 = OpenEditor()
-        editor.Button1.PerformClick()
-        Mouse(editor.PictureBox1, "OnMouseDown", 5, 5)
+        Using viewer As New FileStream(Local("C:\meldaria\keyimage\a.png"), FileMode.Open, FileAccess.Read, FileShare.Read)
+            editor.Button1.PerformClick()
+            Mouse(editor.PictureBox1, "OnMouseDown", 5, 5)
+        End Using
         Return editor
     End Function
 
@@ -169,6 +174,9 @@ Public Class ImageTests
         Mouse(editor.PictureBox9, "OnMouseUp", 260, 260)
         Assert.IsTrue(marked(230, 200), "circle")
         Assert.IsFalse(marked(230, 230), "a ring, not a disc")
+        Mouse(editor.PictureBox9, "OnMouseDown", 160, 160)
+        Mouse(editor.PictureBox9, "OnMouseUp", 100, 100)
+        Assert.IsTrue(marked(130, 100), "a circle dragged up and left covers the dragged area")
     End Sub
 
     <Test>

@@ -29,6 +29,12 @@ Public Class PhraseTests
         ClickRow(picker.ListView4, 2)
         Assert.AreEqual({"主幹動脈に有意な狭窄を認めません。", "頸動脈に有意なプラークを認めません。", "要精密検査"},
                         {Main.TextBox9.Text, Main.TextBox18.Text, Main.TextBox10.Text})
+        For Each list As ListView In {picker.ListView1, picker.ListView2, picker.ListView3, picker.ListView4}
+            ClickRow(list, 0)
+            list.SelectedItems.Clear()
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
+        Next
+        Assert.AreEqual(3, Main.TextBox8.Text.Split({vbCrLf}, StringSplitOptions.None).Length, "a click with no row selected adds nothing")
         picker.Button1.PerformClick()
         Assert.IsTrue(picker.IsDisposed)
     End Sub

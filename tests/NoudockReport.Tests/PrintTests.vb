@@ -89,5 +89,9 @@ Public Class PrintTests
         Dim cells As String() = File.ReadAllLines(saved)
         CollectionAssert.IsSubsetOf({"Sheet2" & vbTab & "D2" & vbTab & "2024/03/15", "Sheet2" & vbTab & "D3" & vbTab & "1234",
                                      "Sheet2" & vbTab & "D5" & vbTab & "山田 花子", "Sheet2" & vbTab & "C3" & vbTab & "患者ID"}, cells)
+
+        ' A book that cannot be saved is reported and not opened.
+        Directory.Delete(Local("C:\NIA2"), True)
+        StringAssert.Contains("NIA2", AnswerDialog(Sub() Main.Button6.PerformClick()))
     End Sub
 End Class
