@@ -302,6 +302,7 @@ Partial Public Class Form1
             g.ScaleTransform(ratio, ratio)
             '描画する
             g.DrawImage(PictureBox6.Image, 0, 0, PictureBox6.Width, PictureBox6.Height)
+            g.Dispose()
 
         End With
         '
@@ -349,6 +350,7 @@ Partial Public Class Form1
             g.ScaleTransform(ratio, ratio)
             '描画する
             g.DrawImage(PictureBox7.Image, 0, 0, PictureBox7.Width, PictureBox7.Height)
+            g.Dispose()
 
         End With
         '
@@ -396,6 +398,7 @@ Partial Public Class Form1
             g.ScaleTransform(ratio, ratio)
             '描画する
             g.DrawImage(PictureBox8.Image, 0, 0, PictureBox8.Width, PictureBox8.Height)
+            g.Dispose()
 
         End With
         '
@@ -443,6 +446,7 @@ Partial Public Class Form1
             g.ScaleTransform(ratio, ratio)
             '描画する
             g.DrawImage(PictureBox9.Image, 0, 0, PictureBox9.Width, PictureBox9.Height)
+            g.Dispose()
 
         End With
         '
@@ -490,6 +494,7 @@ Partial Public Class Form1
             g.ScaleTransform(ratio, ratio)
             '描画する
             g.DrawImage(PictureBox10.Image, 0, 0, PictureBox10.Width, PictureBox10.Height)
+            g.Dispose()
 
         End With
         '
@@ -809,6 +814,7 @@ Partial Public Class Form1
             MyConnection.Close()
             '
         Catch ex As Exception
+            MyConnection.Close()
             MessageBox.Show("SQLアクセスエラー")
         End Try
 
@@ -916,7 +922,7 @@ Partial Public Class Form1
             End Select
             '
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub

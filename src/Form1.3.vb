@@ -98,6 +98,9 @@ Partial Public Class Form1
                 '用紙の設定
                 Dim kind As System.Drawing.Printing.PaperKind
                 kind = System.Drawing.Printing.PaperKind.A4
+                For Each size As System.Drawing.Printing.PaperSize In PrintDocument2.PrinterSettings.PaperSizes
+                    If size.Kind = kind Then PrintDocument2.DefaultPageSettings.PaperSize = size
+                Next
                 PrintDocument2.DefaultPageSettings.Landscape = False
 
                 '帳票開始
@@ -775,7 +778,7 @@ Partial Public Class Form1
             PictureBox11.Image = CType(iData.GetData(DataFormats.Bitmap), Image)
         End If
 
-        strFilePath = "C:\meldaria\keyimage\Copy_" & Format(Now, "yyyyMMddhhmmss") & ".jpg"
+        strFilePath = "C:\meldaria\keyimage\Copy_" & Format(Now, "yyyyMMddHHmmss") & ".jpg"
 
 
         With PictureBox11

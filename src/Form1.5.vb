@@ -129,10 +129,12 @@ Partial Public Class Form1
                     ' size or is empty. Field 0 is the font size in points and must be above zero,
                     ' since Val("") gives 0 and a zero-size Font cannot be created.
                     strLine = Split(strLine1(4) & ",,,,,", ",", , CompareMethod.Binary)
+                    myfont1.Dispose()
                     myfont1 = New Font(strLine1(2), CSng(Val(strLine(0))), FontStyle.Regular)
                     ' Bold only when column 3 reads True. Any other text, including empty, gives
                     ' regular.
                     If strLine1(3) = "True" Then
+                        myfont1.Dispose()
                         myfont1 = New Font(strLine1(2), CSng(Val(strLine(0))), FontStyle.Bold)
                     End If
 
@@ -395,8 +397,10 @@ Partial Public Class Form1
 
 
                         strLine = Split(strLine1(4) & ",,,,,", ",", , CompareMethod.Binary)
+                        myfont1.Dispose()
                         myfont1 = New Font(strLine1(2), CSng(Val(strLine(0))), FontStyle.Regular)
                         If strLine1(3) = "True" Then
+                            myfont1.Dispose()
                             myfont1 = New Font(strLine1(2), CSng(Val(strLine(0))), FontStyle.Bold)
                         End If
 

@@ -268,6 +268,7 @@ Partial Public Class Form1
             SQLCon.Close()
 
         Catch ex As Exception
+            SQLCon.Close()
             MessageBox.Show("SQLアクセスエラー")
         End Try
 

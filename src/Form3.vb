@@ -768,6 +768,7 @@ Public Class Form3
 
         fs = New MemoryStream(File.ReadAllBytes(sfileName))
         PictureBox18.SizeMode = PictureBoxSizeMode.AutoSize
+        If Not PictureBox18.Image Is Nothing Then PictureBox18.Image.Dispose()
         PictureBox18.Image = Image.FromStream(fs)
 
     End Sub
@@ -817,6 +818,7 @@ Public Class Form3
             '拡大率
             g.ScaleTransform(Scale, Scale)
             g.DrawImage(PictureBox10.Image, 0, 0, PictureBox10.Width, PictureBox10.Height)
+            g.Dispose()
             .Refresh()
         End With
 
@@ -859,6 +861,7 @@ Public Class Form3
             '拡大率
             g.ScaleTransform(Scale, Scale)
             g.DrawImage(PictureBox11.Image, 0, 0, PictureBox11.Width, PictureBox11.Height)
+            g.Dispose()
             .Refresh()
         End With
 
@@ -901,6 +904,7 @@ Public Class Form3
             '拡大率
             g.ScaleTransform(Scale, Scale)
             g.DrawImage(PictureBox12.Image, 0, 0, PictureBox12.Width, PictureBox12.Height)
+            g.Dispose()
             .Refresh()
         End With
 
@@ -943,6 +947,7 @@ Public Class Form3
             '拡大率
             g.ScaleTransform(Scale, Scale)
             g.DrawImage(PictureBox13.Image, 0, 0, PictureBox13.Width, PictureBox13.Height)
+            g.Dispose()
             .Refresh()
         End With
 
@@ -985,6 +990,7 @@ Public Class Form3
             '拡大率
             g.ScaleTransform(Scale, Scale)
             g.DrawImage(PictureBox14.Image, 0, 0, PictureBox14.Width, PictureBox14.Height)
+            g.Dispose()
             .Refresh()
         End With
 
@@ -1027,6 +1033,7 @@ Public Class Form3
             '拡大率
             g.ScaleTransform(Scale, Scale)
             g.DrawImage(PictureBox15.Image, 0, 0, PictureBox15.Width, PictureBox15.Height)
+            g.Dispose()
             .Refresh()
         End With
 
@@ -1069,6 +1076,7 @@ Public Class Form3
             '拡大率
             g.ScaleTransform(Scale, Scale)
             g.DrawImage(PictureBox16.Image, 0, 0, PictureBox16.Width, PictureBox16.Height)
+            g.Dispose()
             .Refresh()
         End With
 
@@ -1111,6 +1119,7 @@ Public Class Form3
             '拡大率
             g.ScaleTransform(Scale, Scale)
             g.DrawImage(PictureBox17.Image, 0, 0, PictureBox17.Width, PictureBox17.Height)
+            g.Dispose()
             .Refresh()
         End With
 
@@ -1147,6 +1156,7 @@ Public Class Form3
 
         With PictureBox9
             .SizeMode = PictureBoxSizeMode.StretchImage
+            If Not .Image Is Nothing Then .Image.Dispose()
             .Image = New Bitmap(.Width, .Height)
             g = Graphics.FromImage(.Image)
             With g
@@ -1157,12 +1167,14 @@ Public Class Form3
             '拡大率
             g.ScaleTransform(Scale, Scale)
             g.DrawImage(PictureBox18.Image, 0, 0, PictureBox18.Width, PictureBox18.Height)
+            g.Dispose()
             .Refresh()
         End With
         ' PictureBox20 is a hidden box of the same size and place as PictureBox9. It keeps the
         ' scaled image plus markings, so the frame can be redrawn over a fresh copy at any time.
         With PictureBox20
             .SizeMode = PictureBoxSizeMode.StretchImage
+            If Not .Image Is Nothing Then .Image.Dispose()
             .Image = New Bitmap(.Width, .Height)
             g = Graphics.FromImage(.Image)
             With g
@@ -1173,6 +1185,7 @@ Public Class Form3
             '拡大率
             g.ScaleTransform(Scale, Scale)
             g.DrawImage(PictureBox18.Image, 0, 0, PictureBox18.Width, PictureBox18.Height)
+            g.Dispose()
             .Refresh()
         End With
 
@@ -1629,6 +1642,7 @@ Public Class Form3
         With PictureBox19
             ' The crop bitmap is exactly the frame size. DrawImage copies the source rectangle at
             ' 1:1 pixel scale to its top left.
+            If Not .Image Is Nothing Then .Image.Dispose()
             .Image = New Bitmap(gintPosition(3) - gintPosition(1), gintPosition(4) - gintPosition(2))
             .SizeMode = PictureBoxSizeMode.AutoSize
             g9 = Graphics.FromImage(.Image)
@@ -1797,6 +1811,7 @@ Public Class Form3
             ' Both boxes are 600 by 595, so a scale of 1 keeps frame coordinates identical in both
             ' images.
             g.DrawImage(PictureBox20.Image, 0, 0, PictureBox20.Width, PictureBox20.Height)
+            g.Dispose()
             .Refresh()
         End With
 
