@@ -74,11 +74,6 @@ Public Class ImageTests
         Main.Button24.PerformClick()
         StringAssert.IsMatch("^Copy_\d{14}\.jpg$", WorkingFiles().Single())
     End Sub
-    ''' <summary>A left press, release or click at a point, as the mouse gives it.</summary>
-    Private Sub Mouse(ByVal target As Control, ByVal handler As String, Optional ByVal x As Integer = 0, Optional ByVal y As Integer = 0)
-        Dim args As EventArgs = If(handler = "OnClick", EventArgs.Empty, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
-        GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {args})
-    End Sub
 
     Private Function OpenEditor() As Form3
         Main.Button15.PerformClick()

@@ -10,7 +10,7 @@ Public Class PhraseTests
         Application.DoEvents()
         list.SelectedItems.Clear()
         list.Items(row).Selected = True
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
+        Mouse(list, "OnClick")
     End Sub
 
     <Test>
@@ -32,7 +32,7 @@ Public Class PhraseTests
         For Each list As ListView In {picker.ListView1, picker.ListView2, picker.ListView3, picker.ListView4}
             ClickRow(list, 0)
             list.SelectedItems.Clear()
-            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
+            Mouse(list, "OnClick")
         Next
         Assert.AreEqual(3, Main.TextBox8.Text.Split({vbCrLf}, StringSplitOptions.None).Length, "a click with no row selected adds nothing")
         picker.Button1.PerformClick()

@@ -91,6 +91,13 @@ Public MustInherit Class ProgramRun
         Next
         Return command
     End Function
+
+    ''' <summary>A left press, release or click at a point, as the mouse gives it.</summary>
+    Protected Sub Mouse(ByVal target As Control, ByVal handler As String, Optional ByVal x As Integer = 0, Optional ByVal y As Integer = 0)
+        Dim args As EventArgs = If(handler = "OnClick", EventArgs.Empty, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+        GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {args})
+    End Sub
+
     ''' <summary>Runs a press that opens a modal dialog, and hands the dialog to answer once it shows.</summary>
     Protected Sub WhileDialogOpens(ByVal press As Action, ByVal answer As Action(Of Form))
         Dim timer As New Timer With {.Interval = 100}
