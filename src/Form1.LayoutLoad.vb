@@ -52,7 +52,7 @@ Partial Public Class Form1
                     Dim ds As New DataSet
                     Dim tblName As String = "T_DocForm"
 
-                    cn.ConnectionString = gstrMastercon
+                    cn.ConnectionString = gstrMasterCon
                     cm.Connection = cn
                     ' OLE DB binds "?" placeholders by position and ignores parameter names, so
                     ' the AddWithValue calls must stay in DocCtg, DocNo order.

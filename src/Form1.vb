@@ -411,9 +411,8 @@ Partial Public Class Form1
         ' The first line of ParamDocRoot.dat is comma-separated. Fields 0, 1 and 3 to 9 are read,
         ' so fewer than 10 fields throws. Each path must end with a backslash because the file
         ' name is appended directly.
-        gstrmastercon = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strTemp(0) & "DOCMASTER.mdb;Persist Security Info=False"
-        ' VB identifiers ignore case, so this sets the same variable later read as gstrXPTrans.
-        gstrxptrans = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strTemp(1) & "DOCTRANS.mdb;Persist Security Info=False"
+        gstrMasterCon = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strTemp(0) & "DOCMASTER.mdb;Persist Security Info=False"
+        gstrXPTrans = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strTemp(1) & "DOCTRANS.mdb;Persist Security Info=False"
         gstrCapImageDB = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strTemp(3) & "CapImageDoc.mdb;Persist Security Info=False"
         gstrSaveImagePath = strTemp(4)
         gstrExcelPritMode = strTemp(5)

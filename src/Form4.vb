@@ -101,7 +101,7 @@ Public Class Form4
                     Dim dt As DataTable
                     Dim strTable As String = "M_ShokenMST"
 
-                    cn.ConnectionString = gstrMastercon
+                    cn.ConnectionString = gstrMasterCon
                     cmd.Connection = cn
                     ' Rows are added in query order, so DispOrder sets the order within each tab.
                     cmd.CommandText = "SELECT * from " & strTable & " ORDER BY DispOrder"
