@@ -36,7 +36,7 @@ Partial Public Class Form1
 	''' Reads ParamSQLDB.dat from the program folder into the gstrMSKanja globals. Each tagged line
 	''' sets one global to the text after the line's first "]". Reading stops at [END].
 	''' </summary>
-	Public Sub GetSQLDB() '2.4.2 SQLDBに沿って変数を調整/逆工程
+	Public Sub GetSQLDB()
 		Dim ii As Integer
 		Dim jj As Integer
 		Dim fstr(10) As String
@@ -145,7 +145,7 @@ Partial Public Class Form1
 	''' Fills the entry controls from gstrPatZokuCsv. If the path is empty or the file is missing,
 	''' the controls are left as they are.
 	''' </summary>
-	Public Sub GetOrderInfo() '患者関連をFaxより取り込み2.「登録」
+	Public Sub GetOrderInfo()
 		Dim V As Integer
 		Dim U As Integer
 		Dim fstr(20) As String
