@@ -212,7 +212,7 @@ Partial Public Class Form1
                         End If
 
                         ' Draws from (column 6, column 7) to (column 8, column 9).
-                        g.DrawLine(mypen, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(CStr(strLine1(8)))), CSng(Val(CStr(strLine1(9)))))
+                        g.DrawLine(mypen, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8))), CSng(Val(strLine1(9))))
 
                     Else
 
@@ -249,28 +249,28 @@ Partial Public Class Form1
 
                                 ' Width and height are column 8 minus column 6 and column 9 minus
                                 ' column 7, so columns 6 and 7 must be the top-left corner.
-                                g.DrawRectangle(mypen, CSng(Val(strLine1(6))), CSng(Val(CStr(strLine1(7)))), CSng(Val(CStr(strLine1(8))) - Val(CStr(strLine1(6)))), CSng(Val(CStr(strLine1(9))) - Val(CStr(strLine1(7)))))
+                                g.DrawRectangle(mypen, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
 
                             Case "7"
                                 '灰色
                                 myHatchBrush = New SolidBrush(Color.FromArgb(128, Color.Gray))
-                                g.FillRectangle(myHatchBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(CStr(strLine1(8))) - Val(CStr(strLine1(6)))), CSng(Val(CStr(strLine1(9))) - Val(CStr(strLine1(7)))))
+                                g.FillRectangle(myHatchBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
                             Case "8"
                                 '緑
                                 myHatchBrush = New SolidBrush(Color.FromArgb(128, Color.Green))
-                                g.FillRectangle(myHatchBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(CStr(strLine1(8))) - Val(CStr(strLine1(6)))), CSng(Val(CStr(strLine1(9))) - Val(CStr(strLine1(7)))))
+                                g.FillRectangle(myHatchBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
                             Case "9"
                                 '黄
                                 myHatchBrush = New SolidBrush(Color.FromArgb(128, Color.Yellow))
-                                g.FillRectangle(myHatchBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(CStr(strLine1(8))) - Val(CStr(strLine1(6)))), CSng(Val(CStr(strLine1(9))) - Val(CStr(strLine1(7)))))
+                                g.FillRectangle(myHatchBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
                             Case "10"
                                 'ピンク 
                                 myHatchBrush = New SolidBrush(Color.FromArgb(128, Color.Pink))
-                                g.FillRectangle(myHatchBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(CStr(strLine1(8))) - Val(CStr(strLine1(6)))), CSng(Val(CStr(strLine1(9))) - Val(CStr(strLine1(7)))))
+                                g.FillRectangle(myHatchBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
                             Case "11"
                                 ' 青
                                 myHatchBrush = New SolidBrush(Color.FromArgb(128, Color.Blue))
-                                g.FillRectangle(myHatchBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(CStr(strLine1(8))) - Val(CStr(strLine1(6)))), CSng(Val(CStr(strLine1(9))) - Val(CStr(strLine1(7)))))
+                                g.FillRectangle(myHatchBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
                             Case Else
                         End Select
 
