@@ -262,7 +262,6 @@ Partial Public Class Form1
         Dim ratio As Single
         Dim ratioX As Single
         Dim ratioY As Single
-        Dim strSelectedImageFiles(10) As String
         Dim imagewidth As Long
         Dim imageheight As Long
         Dim picturewidth As Long
@@ -315,7 +314,6 @@ Partial Public Class Form1
         Dim ratio As Single
         Dim ratioX As Single
         Dim ratioY As Single
-        Dim strSelectedImageFiles(10) As String
         Dim imagewidth As Long
         Dim imageheight As Long
         Dim picturewidth As Long
@@ -363,7 +361,6 @@ Partial Public Class Form1
         Dim ratio As Single
         Dim ratioX As Single
         Dim ratioY As Single
-        Dim strSelectedImageFiles(10) As String
         Dim imagewidth As Long
         Dim imageheight As Long
         Dim picturewidth As Long
@@ -411,7 +408,6 @@ Partial Public Class Form1
         Dim ratio As Single
         Dim ratioX As Single
         Dim ratioY As Single
-        Dim strSelectedImageFiles(10) As String
         Dim imagewidth As Long
         Dim imageheight As Long
         Dim picturewidth As Long
@@ -459,7 +455,6 @@ Partial Public Class Form1
         Dim ratio As Single
         Dim ratioX As Single
         Dim ratioY As Single
-        Dim strSelectedImageFiles(10) As String
         Dim imagewidth As Long
         Dim imageheight As Long
         Dim picturewidth As Long

@@ -34,18 +34,12 @@ Partial Public Class Form1
     Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
 
         Dim mypen As Pen 'ペンオブジェクト
-        Dim myBrush As Brush 'ブラシオブジェクト
         Dim myHatchBrush As SolidBrush
-        Dim myfont As Font
         Dim myfont1 As Font
-        Dim myBarFont As Font
         Dim g As Graphics
 
         Dim i As Integer
-        Dim j As Integer
-        Dim x As Integer
         Dim xx As Integer
-        Dim y As Integer
         Dim r As Integer
         Dim h As Integer
         Dim hh As Integer
@@ -60,32 +54,18 @@ Partial Public Class Form1
         Dim ii As Integer
         Dim oswidth As Single
 
-        Dim mypen2 As Pen
-
         Dim addx As Single
         Dim addy As Single
-        Dim textheight As Single
         Dim str As String
         Dim strMark As String
         Dim strNextPage As String
 
         Dim strStar() As String
-        Dim strEnd() As String
-
-        ReDim strEnd(20)
-
 
         mypen = New Pen(Color.Black, 0.6F)
 
-
-        mypen2 = New Pen(Color.Magenta, 2.0F)
-
-
-        myfont = New Font("ＭＳ ゴシック", 10)
         myfont1 = New Font("ＭＳ ゴシック", 14, FontStyle.Regular)
-        myBarFont = New Font("Wingdings 2", 11, FontStyle.Regular)
 
-        myBrush = Brushes.Black
         myHatchBrush = New SolidBrush(Color.FromArgb(128, Color.Black))
         g = e.Graphics
 
@@ -404,7 +384,6 @@ Partial Public Class Form1
                             myfont1 = New Font(strLine1(2), CSng(Val(strLine(0))), FontStyle.Bold)
                         End If
 
-                        textheight = Val(strLine(0))
                         lbltmp.Font = New Font(strLine1(2), Val(strLine(0)))
                         lbltmp.Text = strLine1(2)
 
@@ -511,9 +490,6 @@ Partial Public Class Form1
                                     bw = .Width
                                     bh = .Height
 
-                                    x = bh / hh
-                                    y = bw / xx
-
                                     addx = (bw / xx)
                                     addy = (bh / hh)
 
@@ -541,9 +517,6 @@ Partial Public Class Form1
                                     bw = .Width
                                     bh = .Height
 
-                                    x = bh / hh
-                                    y = bw / xx
-
                                     addx = (bw / xx)
                                     addy = (bh / hh)
 
@@ -563,9 +536,6 @@ Partial Public Class Form1
                                 Else
                                     bw = .Width
                                     bh = .Height
-
-                                    x = bh / hh
-                                    y = bw / xx
 
                                     addx = (bw / xx)
                                     addy = (bh / hh)
@@ -587,9 +557,6 @@ Partial Public Class Form1
                                     bw = .Width
                                     bh = .Height
 
-                                    x = bh / hh
-                                    y = bw / xx
-
                                     addx = (bw / xx)
                                     addy = (bh / hh)
 
@@ -609,9 +576,6 @@ Partial Public Class Form1
                                 Else
                                     bw = .Width
                                     bh = .Height
-
-                                    x = bh / hh
-                                    y = bw / xx
 
                                     addx = (bw / xx)
                                     addy = (bh / hh)

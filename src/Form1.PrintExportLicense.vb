@@ -55,7 +55,6 @@ Partial Public Class Form1
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim i As Integer
         Dim gintcpy As Integer
-        Dim StrStopOpt(10) As String
         Dim strPritMode As String = gstrExcelPritMode
 
         Select Case strPritMode
@@ -191,11 +190,6 @@ Partial Public Class Form1
 
         '印刷処理
         Dim gr As Graphics = e.Graphics
-
-        'ペンとブラシとフォントを作成
-        Dim p As New Pen(Color.Black, 0.2)
-        Dim f As New Font("ＭＳ ゴシック", 12)
-        Dim b As Brush = Brushes.Black
 
         Dim wid As Integer
         Dim hgt As Integer
@@ -482,6 +476,7 @@ Partial Public Class Form1
 
     Private Function ExcelClose(ByVal FilePath As String, _
                           Optional ByVal CancelSave As Boolean = True) As Boolean
+        ExcelClose = False
         frgClose = True
         xlApp.DisplayAlerts = False
         If CancelSave = True Then

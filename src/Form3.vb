@@ -85,10 +85,8 @@ Public Class Form3
 
     Private Sub PictureBox9_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox9.MouseUp
 
-        Dim pic9Width, pic9Height, tintPicX1, tintPicY1, posX, posY, tintWidth, tintHeight As Integer
-        Dim gintPositionSav(4), gintPositionTmp(4), gintPositionDiff(4) As Integer
-        Dim strPositionLog(10) As String
-        Dim posX1, posY1, posX2, posY2 As Integer
+        Dim pic9Width, pic9Height, posX, posY, tintWidth, tintHeight As Integer
+        Dim gintPositionSav(4), gintPositionDiff(4) As Integer
         Dim newPosition1 As Integer
         Dim g As System.Drawing.Graphics
         Dim gs As System.Drawing.Graphics
@@ -365,7 +363,7 @@ Public Class Form3
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         Dim i, j, Val1 As Integer
-        Dim strFullPath, strFileName, strExtension As String       'サブフォルダーの取得
+        Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
@@ -395,7 +393,6 @@ Public Class Form3
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
         For Each newFile In newDir.GetFiles()
             strFullPath = newFile.FullName
-            strFileName = newFile.Name
             strExtension = newFile.Extension
             If strExtension = ".bmp" Or _
                strExtension = ".jpg" Or _
@@ -447,8 +444,6 @@ Public Class Form3
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 
-        Dim pic9Width, pic9Height, pic9Left, pic9Top As Integer       'PictureBox9(画像表示窓）の幅・高さ
-        Dim gintPointPosition(4) As Integer
         Dim sngRatio(4) As Single
         Dim sngRate As Single
 
@@ -600,7 +595,7 @@ Public Class Form3
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
 
-        Dim strSaveDir, strCurrentDateTime, strCurrentDateImageFile, strCurrentDateETImageFile As String
+        Dim strSaveDir, strCurrentDateImageFile As String
 
         ' The save goes into the folder the thumbnails are listed from. The bitmap joins the paged
         ' list on the next scan and can shift the positions of later files.
@@ -781,7 +776,6 @@ Public Class Form3
 
         Dim g As System.Drawing.Graphics
         Dim picHeight, picWidth, picHeight2, picWidth2 As Long
-        Dim gintPosition(10) As String
         Dim Scale, ScaleX, ScaleY As Single
 
         If PictureBox10.Image Is Nothing Then
@@ -828,7 +822,6 @@ Public Class Form3
 
         Dim g As System.Drawing.Graphics
         Dim picHeight, picWidth, picHeight2, picWidth2 As Long
-        Dim gintPosition(10) As String
         Dim Scale, ScaleX, ScaleY As Single
 
         If PictureBox11.Image Is Nothing Then
@@ -871,7 +864,6 @@ Public Class Form3
 
         Dim g As System.Drawing.Graphics
         Dim picHeight, picWidth, picHeight2, picWidth2 As Long
-        Dim gintPosition(10) As String
         Dim Scale, ScaleX, ScaleY As Single
 
         If PictureBox12.Image Is Nothing Then
@@ -914,7 +906,6 @@ Public Class Form3
 
         Dim g As System.Drawing.Graphics
         Dim picHeight, picWidth, picHeight2, picWidth2 As Long
-        Dim gintPosition(10) As String
         Dim Scale, ScaleX, ScaleY As Single
 
         If PictureBox13.Image Is Nothing Then
@@ -957,7 +948,6 @@ Public Class Form3
 
         Dim g As System.Drawing.Graphics
         Dim picHeight, picWidth, picHeight2, picWidth2 As Long
-        Dim gintPosition(10) As String
         Dim Scale, ScaleX, ScaleY As Single
 
         If PictureBox14.Image Is Nothing Then
@@ -1000,7 +990,6 @@ Public Class Form3
 
         Dim g As System.Drawing.Graphics
         Dim picHeight, picWidth, picHeight2, picWidth2 As Long
-        Dim gintPosition(10) As String
         Dim Scale, ScaleX, ScaleY As Single
 
         If PictureBox15.Image Is Nothing Then
@@ -1043,7 +1032,6 @@ Public Class Form3
 
         Dim g As System.Drawing.Graphics
         Dim picHeight, picWidth, picHeight2, picWidth2 As Long
-        Dim gintPosition(10) As String
         Dim Scale, ScaleX, ScaleY As Single
 
         If PictureBox16.Image Is Nothing Then
@@ -1086,7 +1074,6 @@ Public Class Form3
 
         Dim g As System.Drawing.Graphics
         Dim picHeight, picWidth, picHeight2, picWidth2 As Long
-        Dim gintPosition(10) As String
         Dim Scale, ScaleX, ScaleY As Single
 
         If PictureBox17.Image Is Nothing Then
@@ -1133,7 +1120,6 @@ Public Class Form3
 
         Dim g As System.Drawing.Graphics
         Dim picHeight, picWidth, picHeight2, picWidth2 As Long
-        Dim gintPosition(10) As String
         Dim Scale, ScaleX, ScaleY As Single
 
         If PictureBox18.Image Is Nothing Then
@@ -1198,7 +1184,7 @@ Public Class Form3
     Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
 
         Dim i, Val5 As Integer
-        Dim pfileName, strFullPath, strFileName, strExtension As String       'サブフォルダーの取得
+        Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
@@ -1213,7 +1199,6 @@ Public Class Form3
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
         For Each newFile In newDir.GetFiles()
             strFullPath = newFile.FullName
-            strFileName = newFile.Name
             strExtension = newFile.Extension
             If strExtension = ".bmp" Or _
                strExtension = ".jpg" Or _
@@ -1247,7 +1232,7 @@ Public Class Form3
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
 
         Dim i, Val5 As Integer
-        Dim pfileName, strFullPath, strFileName, strExtension As String       'サブフォルダーの取得
+        Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
@@ -1259,7 +1244,6 @@ Public Class Form3
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
         For Each newFile In newDir.GetFiles()
             strFullPath = newFile.FullName
-            strFileName = newFile.Name
             strExtension = newFile.Extension
             If strExtension = ".bmp" Or _
                strExtension = ".jpg" Or _
@@ -1286,7 +1270,7 @@ Public Class Form3
     Private Sub PictureBox3_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseDown
 
         Dim i, Val5 As Integer
-        Dim pfileName, strFullPath, strFileName, strExtension As String       'サブフォルダーの取得
+        Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
@@ -1298,7 +1282,6 @@ Public Class Form3
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
         For Each newFile In newDir.GetFiles()
             strFullPath = newFile.FullName
-            strFileName = newFile.Name
             strExtension = newFile.Extension
             If strExtension = ".bmp" Or _
                strExtension = ".jpg" Or _
@@ -1321,7 +1304,7 @@ Public Class Form3
     Private Sub PictureBox4_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox4.MouseDown
 
         Dim i, Val5 As Integer
-        Dim pfileName, strFullPath, strFileName, strExtension As String       'サブフォルダーの取得
+        Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
@@ -1333,7 +1316,6 @@ Public Class Form3
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
         For Each newFile In newDir.GetFiles()
             strFullPath = newFile.FullName
-            strFileName = newFile.Name
             strExtension = newFile.Extension
             If strExtension = ".bmp" Or _
                strExtension = ".jpg" Or _
@@ -1356,7 +1338,7 @@ Public Class Form3
     Private Sub PictureBox5_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseDown
 
         Dim i, Val5 As Integer
-        Dim pfileName, strFullPath, strFileName, strExtension As String       'サブフォルダーの取得
+        Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
@@ -1368,7 +1350,6 @@ Public Class Form3
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
         For Each newFile In newDir.GetFiles()
             strFullPath = newFile.FullName
-            strFileName = newFile.Name
             strExtension = newFile.Extension
             If strExtension = ".bmp" Or _
                strExtension = ".jpg" Or _
@@ -1391,7 +1372,7 @@ Public Class Form3
     Private Sub PictureBox6_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox6.MouseDown
 
         Dim i, Val5 As Integer
-        Dim pfileName, strFullPath, strFileName, strExtension As String       'サブフォルダーの取得
+        Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
@@ -1403,7 +1384,6 @@ Public Class Form3
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
         For Each newFile In newDir.GetFiles()
             strFullPath = newFile.FullName
-            strFileName = newFile.Name
             strExtension = newFile.Extension
             If strExtension = ".bmp" Or _
                strExtension = ".jpg" Or _
@@ -1426,7 +1406,7 @@ Public Class Form3
     Private Sub PictureBox7_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox7.MouseDown
 
         Dim i, Val5 As Integer
-        Dim pfileName, strFullPath, strFileName, strExtension As String       'サブフォルダーの取得
+        Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
@@ -1438,7 +1418,6 @@ Public Class Form3
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
         For Each newFile In newDir.GetFiles()
             strFullPath = newFile.FullName
-            strFileName = newFile.Name
             strExtension = newFile.Extension
             If strExtension = ".bmp" Or _
                strExtension = ".jpg" Or _
@@ -1461,7 +1440,7 @@ Public Class Form3
     Private Sub PictureBox8_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox8.MouseDown
 
         Dim i, Val5 As Integer
-        Dim pfileName, strFullPath, strFileName, strExtension As String       'サブフォルダーの取得
+        Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
@@ -1473,7 +1452,6 @@ Public Class Form3
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
         For Each newFile In newDir.GetFiles()
             strFullPath = newFile.FullName
-            strFileName = newFile.Name
             strExtension = newFile.Extension
             If strExtension = ".bmp" Or _
                strExtension = ".jpg" Or _
@@ -1496,7 +1474,7 @@ Public Class Form3
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
         Dim i, j, Val1 As Integer
-        Dim strFullPath, strFileName, strExtension As String       'サブフォルダーの取得
+        Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
@@ -1519,7 +1497,6 @@ Public Class Form3
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
         For Each newFile In newDir.GetFiles()
             strFullPath = newFile.FullName
-            strFileName = newFile.Name
             strExtension = newFile.Extension
             If strExtension = ".bmp" Or _
                strExtension = ".jpg" Or _
@@ -1573,19 +1550,9 @@ Public Class Form3
     ''' "04" gets the frame and centre only.
     ''' </summary>
     Public Sub DrawIniArea4Pos(ByVal pintX0 As Integer, ByVal pintY0 As Integer, ByVal pintX1 As Integer, ByVal pintY1 As Integer)
-        Dim gObj As Graphics
-        Dim gintMiddlePosX, gintMiddlePosY As Integer
         ' This local array shadows the field of the same name; (0) and (1) hold the frame centre.
         Dim gintPosition(4) As Integer
-        Dim gobjPen As Pen
-        Dim gobjBrush As Brush
-        Dim gobjFont As Font
-        Dim gstrText(10) As String
-        gobjPen = New Pen(Color.Black, 0.2)                           ' 外枠　黒,太さ=0.2
         Dim objPen As Pen = New Pen(Color.Magenta, 2)                           ' ペンを作成す"""
-
-        gobjFont = New Font("ＭＳ ゴシック", 12)
-        gobjBrush = Brushes.Black
 
         gintPosition(0) = (pintX0 + pintX1) / 2                  '中心点
         gintPosition(1) = (pintY0 + pintY1) / 2
@@ -1621,7 +1588,6 @@ Public Class Form3
     ''' </summary>
     Public Sub DrawSaveImageToP19()
 
-        Dim g19 As Graphics
         Dim pic9 As Bitmap
         Dim g9 As Graphics
         Dim newRect As System.Drawing.Rectangle
@@ -1661,8 +1627,6 @@ Public Class Form3
     ''' gintSquareNo.
     ''' </summary>
     Public Sub MarkSelectSquare(ByVal pintXpos As Integer, ByVal pintYpos As Integer)
-        Dim gObj As Graphics
-        Dim gintMiddlePosX, gintMiddlePosY As Integer
         Dim tintCenter(4) As Integer
         Dim objPen As Pen = New Pen(Color.Magenta, 2)                           ' ペンを作成す"""
 
