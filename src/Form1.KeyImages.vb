@@ -168,10 +168,8 @@ Partial Public Class Form1
         Call System.IO.Directory.CreateDirectory(strSaveDir & "\")
         '
         Dim path As String
-        Dim numFiles As Integer
 
         path = strTemp
-        numFiles = System.IO.Directory.GetFiles(path).Length
         Dim di As IO.DirectoryInfo
         'DirectoryInfo
         di = New IO.DirectoryInfo(path)
@@ -655,7 +653,6 @@ Partial Public Class Form1
         Dim strStudyDate As String
         Dim strSubDir As String
         Dim strPatNameA As String
-        Dim Data(50) As String
 
         '患者ID
         strPatientID = TextBox1.Text & ""
