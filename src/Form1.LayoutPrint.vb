@@ -34,7 +34,7 @@ Partial Public Class Form1
     Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
 
         Dim mypen As Pen 'ペンオブジェクト
-        Dim myHatchBrush As SolidBrush
+        Dim myTintBrush As SolidBrush
         Dim myfont1 As Font
         Dim g As Graphics
 
@@ -66,7 +66,7 @@ Partial Public Class Form1
 
         myfont1 = New Font("ＭＳ ゴシック", 14, FontStyle.Regular)
 
-        myHatchBrush = New SolidBrush(Color.FromArgb(128, Color.Black))
+        myTintBrush = New SolidBrush(Color.FromArgb(128, Color.Black))
         g = e.Graphics
 
         'set to milimeter unit 
@@ -233,24 +233,24 @@ Partial Public Class Form1
 
                             Case "7"
                                 '灰色
-                                myHatchBrush = New SolidBrush(Color.FromArgb(128, Color.Gray))
-                                g.FillRectangle(myHatchBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
+                                myTintBrush = New SolidBrush(Color.FromArgb(128, Color.Gray))
+                                g.FillRectangle(myTintBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
                             Case "8"
                                 '緑
-                                myHatchBrush = New SolidBrush(Color.FromArgb(128, Color.Green))
-                                g.FillRectangle(myHatchBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
+                                myTintBrush = New SolidBrush(Color.FromArgb(128, Color.Green))
+                                g.FillRectangle(myTintBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
                             Case "9"
                                 '黄
-                                myHatchBrush = New SolidBrush(Color.FromArgb(128, Color.Yellow))
-                                g.FillRectangle(myHatchBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
+                                myTintBrush = New SolidBrush(Color.FromArgb(128, Color.Yellow))
+                                g.FillRectangle(myTintBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
                             Case "10"
                                 'ピンク 
-                                myHatchBrush = New SolidBrush(Color.FromArgb(128, Color.Pink))
-                                g.FillRectangle(myHatchBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
+                                myTintBrush = New SolidBrush(Color.FromArgb(128, Color.Pink))
+                                g.FillRectangle(myTintBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
                             Case "11"
                                 ' 青
-                                myHatchBrush = New SolidBrush(Color.FromArgb(128, Color.Blue))
-                                g.FillRectangle(myHatchBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
+                                myTintBrush = New SolidBrush(Color.FromArgb(128, Color.Blue))
+                                g.FillRectangle(myTintBrush, CSng(Val(strLine1(6))), CSng(Val(strLine1(7))), CSng(Val(strLine1(8)) - Val(strLine1(6))), CSng(Val(strLine1(9)) - Val(strLine1(7))))
                             Case Else
                         End Select
 

@@ -54,7 +54,7 @@ Partial Public Class Form1
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim i As Integer
-        Dim gintcpy As Integer
+        Dim intCopies As Integer
         Dim strPritMode As String = gstrExcelPritMode
 
         Select Case strPritMode
@@ -80,9 +80,9 @@ Partial Public Class Form1
         '----------------------------------
         '部数をセット
         '----------------------------------
-        gintcpy = Val(ComboBox2.Text & "")
-        If gintcpy <= 1 Then
-            gintcpy = 1
+        intCopies = Val(ComboBox2.Text & "")
+        If intCopies <= 1 Then
+            intCopies = 1
         End If
 
         '----------------------------------
@@ -103,7 +103,7 @@ Partial Public Class Form1
                 PrintDocument2.DefaultPageSettings.Landscape = False
 
                 '帳票開始
-                For i = 1 To gintcpy
+                For i = 1 To intCopies
                     PrintDocument2.Print()
                 Next i
 

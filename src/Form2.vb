@@ -15,7 +15,7 @@ Public Class Form2
 	End Sub
 
 	Private Sub OnInisetLV01() 'プリンター選択
-		Dim iRtId As Integer
+		Dim iCount As Integer
 		Dim strPrinter As String
 		With Me.ListView1
 			.View = View.Details
@@ -28,8 +28,8 @@ Public Class Form2
 
 		' The first printer is preselected so OK works without a click. With no printers
 		' installed, OK does nothing.
-		iRtId = Me.ListView1.Items.Count
-		If iRtId >= 1 Then
+		iCount = Me.ListView1.Items.Count
+		If iCount >= 1 Then
 			Me.ListView1.Items.Item(0).Selected = True '1行目をフォーカス
 			Me.ListView1.Select() 'フォーカス
 		End If
@@ -58,9 +58,9 @@ Public Class Form2
 
 	Private Sub ListView1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView1.Click
 
-		Dim iRtId As Integer
-		iRtId = Me.ListView1.Items.Count
-		If iRtId = 0 Then Exit Sub
+		Dim iCount As Integer
+		iCount = Me.ListView1.Items.Count
+		If iCount = 0 Then Exit Sub
 
 	End Sub
 End Class

@@ -362,22 +362,22 @@ Public Class Form3
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
-        Dim i, j, Val1 As Integer
+        Dim i, j, intFirstNo As Integer
         Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
-        Val1 = Val(TextBox1.Text & "")
+        intFirstNo = Val(TextBox1.Text & "")
 
         ' Back one page of 8, never before the first file. From 5 the start becomes 1, showing
         ' files 1 to 8. Non-numeric text reads as 0 and also lands on 1.
-        Val1 = Val1 - 8
-        If Val1 <= 0 Then
-            Val1 = 1
+        intFirstNo = intFirstNo - 8
+        If intFirstNo <= 0 Then
+            intFirstNo = 1
         End If
 
-        TextBox1.Text = Val1
-        TextBox2.Text = Val1 + 7
+        TextBox1.Text = intFirstNo
+        TextBox2.Text = intFirstNo + 7
 
         ' Names are cleared and thumbnail images disposed before the rescan, so slots with no file
         ' on this page stay empty.
@@ -401,37 +401,38 @@ Public Class Form3
                strExtension = ".JPG" Or _
                strExtension = ".PNG" Then
 
-                    ' i is 1-based. The page shows positions Val1 to Val1 plus 7 in slots 1 to 8.
+                    ' i is 1-based. The page shows positions intFirstNo to intFirstNo plus 7 in slots
+                    ' 1 to 8.
                     Select Case i
-                        Case Val1
+                        Case intFirstNo
                             Call DispOneImagePic10(strFullPath)
                             Call DispPic10toPic1()
                             gstrKeyFileName(1) = newFile.Name
-                        Case Val1 + 1
+                        Case intFirstNo + 1
                             Call DispOneImagePic11(strFullPath)
                             Call DispPic11toPic2()
                             gstrKeyFileName(2) = newFile.Name
-                        Case Val1 + 2
+                        Case intFirstNo + 2
                             Call DispOneImagePic12(strFullPath)
                             Call DispPic12toPic3()
                             gstrKeyFileName(3) = newFile.Name
-                        Case Val1 + 3
+                        Case intFirstNo + 3
                             Call DispOneImagePic13(strFullPath)
                             Call DispPic13toPic4()
                             gstrKeyFileName(4) = newFile.Name
-                        Case Val1 + 4
+                        Case intFirstNo + 4
                             Call DispOneImagePic14(strFullPath)
                             Call DispPic14toPic5()
                             gstrKeyFileName(5) = newFile.Name
-                        Case Val1 + 5
+                        Case intFirstNo + 5
                             Call DispOneImagePic15(strFullPath)
                             Call DispPic15toPic6()
                             gstrKeyFileName(6) = newFile.Name
-                        Case Val1 + 6
+                        Case intFirstNo + 6
                             Call DispOneImagePic16(strFullPath)
                             Call DispPic16toPic7()
                             gstrKeyFileName(7) = newFile.Name
-                        Case Val1 + 7
+                        Case intFirstNo + 7
                             Call DispOneImagePic17(strFullPath)
                             Call DispPic17toPic8()
                             gstrKeyFileName(8) = newFile.Name
@@ -1183,7 +1184,7 @@ Public Class Form3
 
     Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
 
-        Dim i, Val5 As Integer
+        Dim i, intFirstNo As Integer
         Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
@@ -1193,7 +1194,7 @@ Public Class Form3
         ' file opens.
         gstrAssignKeyFile = gstrKeyFileName(1)
 
-        Val5 = Val(TextBox1.Text & "")
+        intFirstNo = Val(TextBox1.Text & "")
 
         i = 1
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
@@ -1209,7 +1210,7 @@ Public Class Form3
 
                 Select Case i
                     ' If no file sits at that position, PictureBox9 keeps its previous image.
-                    Case Val5
+                    Case intFirstNo
                         Call DispOneImagePic18(strFullPath)
                         ' Loading a new image leaves gintPosition as it was. No frame shows until
                         ' Button3 or a handle drag redraws it.
@@ -1231,14 +1232,14 @@ Public Class Form3
     ''' </summary>
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
 
-        Dim i, Val5 As Integer
+        Dim i, intFirstNo As Integer
         Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
         gstrAssignKeyFile = gstrKeyFileName(2)
 
-        Val5 = Val(TextBox1.Text & "")
+        intFirstNo = Val(TextBox1.Text & "")
 
         i = 1
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
@@ -1253,7 +1254,7 @@ Public Class Form3
                strExtension = ".PNG" Then
 
                 Select Case i
-                    Case Val5 + 1
+                    Case intFirstNo + 1
                         Call DispOneImagePic18(strFullPath)
                         Call DispPic18toPic9()
                 End Select
@@ -1269,14 +1270,14 @@ Public Class Form3
 
     Private Sub PictureBox3_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseDown
 
-        Dim i, Val5 As Integer
+        Dim i, intFirstNo As Integer
         Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
         gstrAssignKeyFile = gstrKeyFileName(3)
 
-        Val5 = Val(TextBox1.Text & "")
+        intFirstNo = Val(TextBox1.Text & "")
 
         i = 1
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
@@ -1291,7 +1292,7 @@ Public Class Form3
                strExtension = ".PNG" Then
 
                 Select Case i
-                    Case Val5 + 2
+                    Case intFirstNo + 2
                         Call DispOneImagePic18(strFullPath)
                         Call DispPic18toPic9()
                 End Select
@@ -1303,14 +1304,14 @@ Public Class Form3
 
     Private Sub PictureBox4_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox4.MouseDown
 
-        Dim i, Val5 As Integer
+        Dim i, intFirstNo As Integer
         Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
         gstrAssignKeyFile = gstrKeyFileName(4)
 
-        Val5 = Val(TextBox1.Text & "")
+        intFirstNo = Val(TextBox1.Text & "")
 
         i = 1
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
@@ -1325,7 +1326,7 @@ Public Class Form3
                strExtension = ".PNG" Then
 
                 Select Case i
-                    Case Val5 + 3
+                    Case intFirstNo + 3
                         Call DispOneImagePic18(strFullPath)
                         Call DispPic18toPic9()
                 End Select
@@ -1337,14 +1338,14 @@ Public Class Form3
 
     Private Sub PictureBox5_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseDown
 
-        Dim i, Val5 As Integer
+        Dim i, intFirstNo As Integer
         Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
         gstrAssignKeyFile = gstrKeyFileName(5)
 
-        Val5 = Val(TextBox1.Text & "")
+        intFirstNo = Val(TextBox1.Text & "")
 
         i = 1
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
@@ -1359,7 +1360,7 @@ Public Class Form3
                strExtension = ".PNG" Then
 
                 Select Case i
-                    Case Val5 + 4
+                    Case intFirstNo + 4
                         Call DispOneImagePic18(strFullPath)
                         Call DispPic18toPic9()
                 End Select
@@ -1371,14 +1372,14 @@ Public Class Form3
 
     Private Sub PictureBox6_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox6.MouseDown
 
-        Dim i, Val5 As Integer
+        Dim i, intFirstNo As Integer
         Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
         gstrAssignKeyFile = gstrKeyFileName(6)
 
-        Val5 = Val(TextBox1.Text & "")
+        intFirstNo = Val(TextBox1.Text & "")
 
         i = 1
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
@@ -1393,7 +1394,7 @@ Public Class Form3
                strExtension = ".PNG" Then
 
                 Select Case i
-                    Case Val5 + 5
+                    Case intFirstNo + 5
                         Call DispOneImagePic18(strFullPath)
                         Call DispPic18toPic9()
                 End Select
@@ -1405,14 +1406,14 @@ Public Class Form3
 
     Private Sub PictureBox7_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox7.MouseDown
 
-        Dim i, Val5 As Integer
+        Dim i, intFirstNo As Integer
         Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
         gstrAssignKeyFile = gstrKeyFileName(7)
 
-        Val5 = Val(TextBox1.Text & "")
+        intFirstNo = Val(TextBox1.Text & "")
 
         i = 1
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
@@ -1427,7 +1428,7 @@ Public Class Form3
                strExtension = ".PNG" Then
 
                 Select Case i
-                    Case Val5 + 6
+                    Case intFirstNo + 6
                         Call DispOneImagePic18(strFullPath)
                         Call DispPic18toPic9()
                 End Select
@@ -1439,14 +1440,14 @@ Public Class Form3
 
     Private Sub PictureBox8_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox8.MouseDown
 
-        Dim i, Val5 As Integer
+        Dim i, intFirstNo As Integer
         Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
         gstrAssignKeyFile = gstrKeyFileName(8)
 
-        Val5 = Val(TextBox1.Text & "")
+        intFirstNo = Val(TextBox1.Text & "")
 
         i = 1
         newDir = New DirectoryInfo("C:\meldaria\keyimage\")
@@ -1461,7 +1462,7 @@ Public Class Form3
                strExtension = ".PNG" Then
 
                 Select Case i
-                    Case Val5 + 7
+                    Case intFirstNo + 7
                         Call DispOneImagePic18(strFullPath)
                         Call DispPic18toPic9()
                 End Select
@@ -1473,19 +1474,19 @@ Public Class Form3
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
-        Dim i, j, Val1 As Integer
+        Dim i, j, intFirstNo As Integer
         Dim strFullPath, strExtension As String       'サブフォルダーの取得
         Dim newDir As DirectoryInfo
         Dim newFile As FileInfo
 
-        Val1 = Val(TextBox1.Text & "")
+        intFirstNo = Val(TextBox1.Text & "")
 
         ' There is no upper limit. Past the last file every slot stays empty while the text boxes
         ' still advance.
-        Val1 = Val1 + 8
+        intFirstNo = intFirstNo + 8
 
-        TextBox1.Text = Val1
-        TextBox2.Text = Val1 + 7
+        TextBox1.Text = intFirstNo
+        TextBox2.Text = intFirstNo + 7
 
         For j = 1 To 20
             gstrKeyFileName(j) = ""
@@ -1506,35 +1507,35 @@ Public Class Form3
                strExtension = ".PNG" Then
 
                 Select Case i
-                    Case Val1
+                    Case intFirstNo
                         Call DispOneImagePic10(strFullPath)
                         Call DispPic10toPic1()
                         gstrKeyFileName(1) = newFile.Name
-                    Case Val1 + 1
+                    Case intFirstNo + 1
                         Call DispOneImagePic11(strFullPath)
                         Call DispPic11toPic2()
                         gstrKeyFileName(2) = newFile.Name
-                    Case Val1 + 2
+                    Case intFirstNo + 2
                         Call DispOneImagePic12(strFullPath)
                         Call DispPic12toPic3()
                         gstrKeyFileName(3) = newFile.Name
-                    Case Val1 + 3
+                    Case intFirstNo + 3
                         Call DispOneImagePic13(strFullPath)
                         Call DispPic13toPic4()
                         gstrKeyFileName(4) = newFile.Name
-                    Case Val1 + 4
+                    Case intFirstNo + 4
                         Call DispOneImagePic14(strFullPath)
                         Call DispPic14toPic5()
                         gstrKeyFileName(5) = newFile.Name
-                    Case Val1 + 5
+                    Case intFirstNo + 5
                         Call DispOneImagePic15(strFullPath)
                         Call DispPic15toPic6()
                         gstrKeyFileName(6) = newFile.Name
-                    Case Val1 + 6
+                    Case intFirstNo + 6
                         Call DispOneImagePic16(strFullPath)
                         Call DispPic16toPic7()
                         gstrKeyFileName(7) = newFile.Name
-                    Case Val1 + 7
+                    Case intFirstNo + 7
                         Call DispOneImagePic17(strFullPath)
                         Call DispPic17toPic8()
                         gstrKeyFileName(8) = newFile.Name
@@ -1550,12 +1551,11 @@ Public Class Form3
     ''' "04" gets the frame and centre only.
     ''' </summary>
     Public Sub DrawIniArea4Pos(ByVal pintX0 As Integer, ByVal pintY0 As Integer, ByVal pintX1 As Integer, ByVal pintY1 As Integer)
-        ' This local array shadows the field of the same name; (0) and (1) hold the frame centre.
-        Dim gintPosition(4) As Integer
+        Dim tintCenter(4) As Integer
         Dim objPen As Pen = New Pen(Color.Magenta, 2)                           ' ペンを作成す"""
 
-        gintPosition(0) = (pintX0 + pintX1) / 2                  '中心点
-        gintPosition(1) = (pintY0 + pintY1) / 2
+        tintCenter(0) = (pintX0 + pintX1) / 2                  '中心点
+        tintCenter(1) = (pintY0 + pintY1) / 2
 
         ' CreateGraphics paints on the screen only. The frame and handles are not part of
         ' PictureBox9.Image, vanish at the next repaint and never reach the crop.
@@ -1568,14 +1568,14 @@ Public Class Form3
                 PictureBox9.CreateGraphics.DrawRectangle(objPen, pintX0 - 8, pintY1 - 8, 16, 16)
                 PictureBox9.CreateGraphics.DrawRectangle(objPen, pintX1 - 8, pintY1 - 8, 16, 16)
 
-                PictureBox9.CreateGraphics.DrawRectangle(objPen, gintPosition(0) - 8, pintY0 - 8, 16, 16)
-                PictureBox9.CreateGraphics.DrawRectangle(objPen, pintX0 - 8, gintPosition(1) - 8, 16, 16)
-                PictureBox9.CreateGraphics.DrawRectangle(objPen, pintX1 - 8, gintPosition(1) - 8, 16, 16)
-                PictureBox9.CreateGraphics.DrawRectangle(objPen, gintPosition(0) - 8, pintY1 - 8, 16, 16)
+                PictureBox9.CreateGraphics.DrawRectangle(objPen, tintCenter(0) - 8, pintY0 - 8, 16, 16)
+                PictureBox9.CreateGraphics.DrawRectangle(objPen, pintX0 - 8, tintCenter(1) - 8, 16, 16)
+                PictureBox9.CreateGraphics.DrawRectangle(objPen, pintX1 - 8, tintCenter(1) - 8, 16, 16)
+                PictureBox9.CreateGraphics.DrawRectangle(objPen, tintCenter(0) - 8, pintY1 - 8, 16, 16)
 
             Case "04"     '分割トリミング
         End Select
-        PictureBox9.CreateGraphics.DrawRectangle(objPen, gintPosition(0) - 8, gintPosition(1) - 8, 16, 16)
+        PictureBox9.CreateGraphics.DrawRectangle(objPen, tintCenter(0) - 8, tintCenter(1) - 8, 16, 16)
 
     End Sub
 
