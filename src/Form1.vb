@@ -356,13 +356,13 @@ Partial Public Class Form1
                         With ListView1
                             ' The second argument is the image index, not the row position.
                             .Items.Add(strdata(1), intV)
-                            .Items.Item(intV).SubItems.Add((strdata(2)))
-                            .Items.Item(intV).SubItems.Add((strdata(3)))
-                            .Items.Item(intV).SubItems.Add((strdata(4)))
-                            .Items.Item(intV).SubItems.Add((strdata(5)))
-                            .Items.Item(intV).SubItems.Add((strdata(6)))
-                            .Items.Item(intV).SubItems.Add((strdata(7)))
-                            .Items.Item(intV).SubItems.Add((strdata(8)))
+                            .Items.Item(intV).SubItems.Add(strdata(2))
+                            .Items.Item(intV).SubItems.Add(strdata(3))
+                            .Items.Item(intV).SubItems.Add(strdata(4))
+                            .Items.Item(intV).SubItems.Add(strdata(5))
+                            .Items.Item(intV).SubItems.Add(strdata(6))
+                            .Items.Item(intV).SubItems.Add(strdata(7))
+                            .Items.Item(intV).SubItems.Add(strdata(8))
                         End With
                         intV = intV + 1
                     Next intRecords
