@@ -501,11 +501,10 @@ Partial Public Class Form1
     ''' reads from fs while it is shown, so fs stays open.
     ''' </summary>
     Public Sub DispOneImagePic6(ByVal pfileName As String)
-        Dim fileName As String = pfileName
         '
-        If Len(fileName) = 0 Then Exit Sub
+        If Len(pfileName) = 0 Then Exit Sub
         '
-        Dim fs As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(fileName))
+        Dim fs As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(pfileName))
 
         'あわせて、PictureBoxのSizeModeプロパティをセットする
         PictureBox6.SizeMode = PictureBoxSizeMode.AutoSize
@@ -515,11 +514,10 @@ Partial Public Class Form1
     End Sub
 
     Public Sub DispOneImagePic7(ByVal pfileName As String)
-        Dim fileName As String = pfileName
         '
-        If Len(fileName) = 0 Then Exit Sub
+        If Len(pfileName) = 0 Then Exit Sub
         '
-        Dim fs As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(fileName))
+        Dim fs As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(pfileName))
 
         'あわせて、PictureBoxのSizeModeプロパティをセットする
         PictureBox7.SizeMode = PictureBoxSizeMode.AutoSize
@@ -530,11 +528,10 @@ Partial Public Class Form1
     End Sub
 
     Public Sub DispOneImagePic8(ByVal pfileName As String)
-        Dim fileName As String = pfileName
         '
-        If Len(fileName) = 0 Then Exit Sub
+        If Len(pfileName) = 0 Then Exit Sub
         '
-        Dim fs As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(fileName))
+        Dim fs As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(pfileName))
 
         'あわせて、PictureBoxのSizeModeプロパティをセットする
         PictureBox8.SizeMode = PictureBoxSizeMode.AutoSize
@@ -545,11 +542,10 @@ Partial Public Class Form1
     End Sub
 
     Public Sub DispOneImagePic9(ByVal pfileName As String)
-        Dim fileName As String = pfileName
         '
-        If Len(fileName) = 0 Then Exit Sub
+        If Len(pfileName) = 0 Then Exit Sub
         '
-        Dim fs As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(fileName))
+        Dim fs As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(pfileName))
 
         'あわせて、PictureBoxのSizeModeプロパティをセットする
         PictureBox9.SizeMode = PictureBoxSizeMode.AutoSize
@@ -560,11 +556,10 @@ Partial Public Class Form1
     End Sub
 
     Public Sub DispOneImagePic10(ByVal pfileName As String)
-        Dim fileName As String = pfileName
         '
-        If Len(fileName) = 0 Then Exit Sub
+        If Len(pfileName) = 0 Then Exit Sub
         '
-        Dim fs As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(fileName))
+        Dim fs As New System.IO.MemoryStream(System.IO.File.ReadAllBytes(pfileName))
 
         'あわせて、PictureBoxのSizeModeプロパティをセットする
         PictureBox10.SizeMode = PictureBoxSizeMode.AutoSize

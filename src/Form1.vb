@@ -515,8 +515,6 @@ Partial Public Class Form1
         Dim cnt As Integer
         Dim strdata(50) As String
 
-        Dim strkey As String
-        strkey = pstrKey
         strSQL = "SELECT * FROM T_DocRpt WHERE Satsuei_ID = ?"
 
         Using SQLCon As New OleDb.OleDbConnection
@@ -529,7 +527,7 @@ Partial Public Class Form1
                     SQLCon.ConnectionString = gstrXPTrans
                     SQLCmd.Connection = SQLCon
                     SQLCmd.CommandText = strSQL
-                    SQLCmd.Parameters.AddWithValue("@Satsuei_ID", strkey)
+                    SQLCmd.Parameters.AddWithValue("@Satsuei_ID", pstrKey)
                     DAdpter.SelectCommand = SQLCmd
                     DAdpter.Fill(Mydataset, strTable)
                     myTable = Mydataset.Tables("T_DocRpt") 'データテーブルを得る

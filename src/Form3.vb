@@ -624,14 +624,12 @@ Public Class Form3
     Public Sub DispOneImagePic10(ByVal pfileName As String)
 
         Dim fs As MemoryStream
-        Dim sfileName As String
 
-        sfileName = pfileName
-        If Len(sfileName) = 0 Then
+        If Len(pfileName) = 0 Then
             Exit Sub
         End If
 
-        fs = New MemoryStream(File.ReadAllBytes(sfileName))
+        fs = New MemoryStream(File.ReadAllBytes(pfileName))
         ' AutoSize makes this hidden box take the image's own pixel size. DispPic10toPic1 reads
         ' PictureBox10.Width and Height as the source size, so the thumbnail scale depends on this
         ' setting.
@@ -643,14 +641,12 @@ Public Class Form3
     Public Sub DispOneImagePic11(ByVal pfileName As String)
 
         Dim fs As MemoryStream
-        Dim sfileName As String
 
-        sfileName = pfileName
-        If Len(sfileName) = 0 Then
+        If Len(pfileName) = 0 Then
             Exit Sub
         End If
 
-        fs = New MemoryStream(File.ReadAllBytes(sfileName))
+        fs = New MemoryStream(File.ReadAllBytes(pfileName))
         PictureBox11.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox11.Image = Image.FromStream(fs)
 
@@ -659,14 +655,12 @@ Public Class Form3
     Public Sub DispOneImagePic12(ByVal pfileName As String)
 
         Dim fs As MemoryStream
-        Dim sfileName As String
 
-        sfileName = pfileName
-        If Len(sfileName) = 0 Then
+        If Len(pfileName) = 0 Then
             Exit Sub
         End If
 
-        fs = New MemoryStream(File.ReadAllBytes(sfileName))
+        fs = New MemoryStream(File.ReadAllBytes(pfileName))
         PictureBox12.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox12.Image = Image.FromStream(fs)
 
@@ -675,14 +669,12 @@ Public Class Form3
     Public Sub DispOneImagePic13(ByVal pfileName As String)
 
         Dim fs As MemoryStream
-        Dim sfileName As String
 
-        sfileName = pfileName
-        If Len(sfileName) = 0 Then
+        If Len(pfileName) = 0 Then
             Exit Sub
         End If
 
-        fs = New MemoryStream(File.ReadAllBytes(sfileName))
+        fs = New MemoryStream(File.ReadAllBytes(pfileName))
         PictureBox13.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox13.Image = Image.FromStream(fs)
 
@@ -691,14 +683,12 @@ Public Class Form3
     Public Sub DispOneImagePic14(ByVal pfileName As String)
 
         Dim fs As MemoryStream
-        Dim sfileName As String
 
-        sfileName = pfileName
-        If Len(sfileName) = 0 Then
+        If Len(pfileName) = 0 Then
             Exit Sub
         End If
 
-        fs = New MemoryStream(File.ReadAllBytes(sfileName))
+        fs = New MemoryStream(File.ReadAllBytes(pfileName))
         PictureBox14.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox14.Image = Image.FromStream(fs)
 
@@ -707,14 +697,12 @@ Public Class Form3
     Public Sub DispOneImagePic15(ByVal pfileName As String)
 
         Dim fs As MemoryStream
-        Dim sfileName As String
 
-        sfileName = pfileName
-        If Len(sfileName) = 0 Then
+        If Len(pfileName) = 0 Then
             Exit Sub
         End If
 
-        fs = New MemoryStream(File.ReadAllBytes(sfileName))
+        fs = New MemoryStream(File.ReadAllBytes(pfileName))
         PictureBox15.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox15.Image = Image.FromStream(fs)
 
@@ -723,14 +711,12 @@ Public Class Form3
     Public Sub DispOneImagePic16(ByVal pfileName As String)
 
         Dim fs As MemoryStream
-        Dim sfileName As String
 
-        sfileName = pfileName
-        If Len(sfileName) = 0 Then
+        If Len(pfileName) = 0 Then
             Exit Sub
         End If
 
-        fs = New MemoryStream(File.ReadAllBytes(sfileName))
+        fs = New MemoryStream(File.ReadAllBytes(pfileName))
         PictureBox16.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox16.Image = Image.FromStream(fs)
 
@@ -739,14 +725,12 @@ Public Class Form3
     Public Sub DispOneImagePic17(ByVal pfileName As String)
 
         Dim fs As MemoryStream
-        Dim sfileName As String
 
-        sfileName = pfileName
-        If Len(sfileName) = 0 Then
+        If Len(pfileName) = 0 Then
             Exit Sub
         End If
 
-        fs = New MemoryStream(File.ReadAllBytes(sfileName))
+        fs = New MemoryStream(File.ReadAllBytes(pfileName))
         PictureBox17.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox17.Image = Image.FromStream(fs)
 
@@ -755,14 +739,12 @@ Public Class Form3
     Public Sub DispOneImagePic18(ByVal pfileName As String)
 
         Dim fs As MemoryStream
-        Dim sfileName As String
 
-        sfileName = pfileName
-        If Len(sfileName) = 0 Then
+        If Len(pfileName) = 0 Then
             Exit Sub
         End If
 
-        fs = New MemoryStream(File.ReadAllBytes(sfileName))
+        fs = New MemoryStream(File.ReadAllBytes(pfileName))
         PictureBox18.SizeMode = PictureBoxSizeMode.AutoSize
         If Not PictureBox18.Image Is Nothing Then PictureBox18.Image.Dispose()
         PictureBox18.Image = Image.FromStream(fs)
