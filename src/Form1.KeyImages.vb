@@ -524,7 +524,6 @@ Partial Public Class Form1
         '指定したファイルをPictureBox7に表示する
         PictureBox7.Image = Image.FromStream(fs)
 
-
     End Sub
 
     Public Sub DispOneImagePic8(ByVal pfileName As String)
@@ -537,7 +536,6 @@ Partial Public Class Form1
         PictureBox8.SizeMode = PictureBoxSizeMode.AutoSize
         '指定したファイルをPictureBox8に表示する
         PictureBox8.Image = Image.FromStream(fs)
-
 
     End Sub
 
@@ -552,7 +550,6 @@ Partial Public Class Form1
         '指定したファイルをPictureBox9に表示する
         PictureBox9.Image = Image.FromStream(fs)
 
-
     End Sub
 
     Public Sub DispOneImagePic10(ByVal pfileName As String)
@@ -565,7 +562,6 @@ Partial Public Class Form1
         PictureBox10.SizeMode = PictureBoxSizeMode.AutoSize
         '指定したファイルをPictureBox10に表示する
         PictureBox10.Image = Image.FromStream(fs)
-
 
     End Sub
 
